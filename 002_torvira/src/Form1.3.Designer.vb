@@ -1,0 +1,51 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents videotutorialesItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btn_editarimagen As System.Windows.Forms.Button
+    Public WithEvents pb_tipoI As System.Windows.Forms.PictureBox
+    Friend WithEvents ToolTip As System.Windows.Forms.ToolTip
+    Friend WithEvents btn_nuevoI As System.Windows.Forms.Button
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents cbo_tipoB As System.Windows.Forms.ComboBox
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents txt_preguntaB As System.Windows.Forms.TextBox
+    Friend WithEvents btn_nuevoB As System.Windows.Forms.Button
+    Friend WithEvents btn_guardarcambiosB As System.Windows.Forms.Button
+    Friend WithEvents TabControl2 As System.Windows.Forms.TabControl
+    Friend WithEvents Img1 As System.Windows.Forms.TabPage
+    Friend WithEvents Img2 As System.Windows.Forms.TabPage
+    Friend WithEvents Img3 As System.Windows.Forms.TabPage
+    Friend WithEvents Img4 As System.Windows.Forms.TabPage
+    Friend WithEvents Img5 As System.Windows.Forms.TabPage
+    Friend WithEvents Img6 As System.Windows.Forms.TabPage
+    Friend WithEvents Img7 As System.Windows.Forms.TabPage
+    Friend WithEvents Img8 As System.Windows.Forms.TabPage
+    Friend WithEvents Img9 As System.Windows.Forms.TabPage
+    Friend WithEvents Img10 As System.Windows.Forms.TabPage
+    Friend WithEvents Img11 As System.Windows.Forms.TabPage
+    Friend WithEvents picImg1 As System.Windows.Forms.PictureBox
+    Friend WithEvents picImg2 As System.Windows.Forms.PictureBox
+    Friend WithEvents picImg3 As System.Windows.Forms.PictureBox
+    Friend WithEvents picImg4 As System.Windows.Forms.PictureBox
+    Friend WithEvents picImg5 As System.Windows.Forms.PictureBox
+    Friend WithEvents picImg6 As System.Windows.Forms.PictureBox
+    Friend WithEvents picImg7 As System.Windows.Forms.PictureBox
+    Friend WithEvents picImg8 As System.Windows.Forms.PictureBox
+    Friend WithEvents picImg9 As System.Windows.Forms.PictureBox
+    Friend WithEvents picImg10 As System.Windows.Forms.PictureBox
+    Friend WithEvents picImg11 As System.Windows.Forms.PictureBox
+    Friend WithEvents lbl_Img1 As System.Windows.Forms.Label
+    Friend WithEvents lbl_cxgImg1 As System.Windows.Forms.Label
+    Friend WithEvents lbl_cxpImg1 As System.Windows.Forms.Label
+    Friend WithEvents lbl_cygImg1 As System.Windows.Forms.Label
+    Friend WithEvents lbl_cypImg1 As System.Windows.Forms.Label
+    Friend WithEvents lbl_cygImg2 As System.Windows.Forms.Label
+    Friend WithEvents lbl_cypImg2 As System.Windows.Forms.Label
+    Friend WithEvents lbl_cxgImg2 As System.Windows.Forms.Label
+    Friend WithEvents lbl_cxpImg2 As System.Windows.Forms.Label
+    Friend WithEvents lbl_Img2 As System.Windows.Forms.Label
+    Friend WithEvents lbl_cygImg3 As System.Windows.Forms.Label
+    Friend WithEvents lbl_cypImg3 As System.Windows.Forms.Label
+    Friend WithEvents lbl_cxgImg3 As System.Windows.Forms.Label
+End Class
