@@ -97,7 +97,7 @@ Partial Public Class Form1
 
                 Dim resultado As DialogResult = .ShowDialog()
                 If resultado = DialogResult.OK Then
-                    Dim zip As New Ionic.Utils.Zip.ZipFile(.FileName)
+                    Dim zip As New Ionic.Zip.ZipFile(.FileName)
                     '.AddDirectory(DirectoryPath: String, directoryPathInArchive: String)
                     zip.AddDirectory(parent, "project\")
                     zip.Save(.FileName)

@@ -1,6 +1,6 @@
 Imports System.IO
 Imports System.Xml
-Imports Ionic.Utils.Zip
+Imports Ionic.Zip
 
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
@@ -363,7 +363,7 @@ Partial Public Class Form1
                         ' Entries whose path leads outside the module folder are skipped without a
                         ' message, and the other entries are still extracted.
                         If EntradaDentroDe(carpetaDestino, e3.FileName) Then
-                            e3.Extract(carpetaDestino, True)
+                            e3.Extract(carpetaDestino, ExtractExistingFileAction.OverwriteSilently)
                         End If
                     Next
                 End Using

@@ -1,6 +1,6 @@
 Imports System.Xml
 Imports System.IO
-Imports Ionic.Utils.Zip
+Imports Ionic.Zip
 
 
 Partial Public Class Form1

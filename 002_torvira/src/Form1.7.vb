@@ -1,6 +1,6 @@
 Option Strict Off
 Option Explicit On
-Imports Ionic.Utils.Zip
+Imports Ionic.Zip
 Imports System.Xml
 Imports System.IO
 

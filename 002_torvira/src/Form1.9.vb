@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports System.Xml
 Imports System.Text
 Imports System.IO
-Imports Ionic.Utils.Zip
+Imports Ionic.Zip
 
 
 Partial Public Class Form1
