@@ -42,7 +42,9 @@ Partial Public Class Form1
             Exit Function
         Else
             ' Returns the text after the last Caracter: ("a\b\c.txt", "\") gives "c.txt". If any
-            ' other character is missing, InStrRev gives 0 and the whole string comes back.
+            ' other character is missing, InStrRev gives 0 and the whole string comes back. "\"
+            ' stands for the system's folder separator, so paths split the same on every system.
+            If Caracter = "\" Then Path = Path.Replace(System.IO.Path.DirectorySeparatorChar, "\"c)
             Palabra = Microsoft.VisualBasic.Right(Path, Len(Path) - InStrRev(Path, Caracter))
             Return Palabra
         End If

@@ -346,7 +346,7 @@ Partial Public Class Form1
 
             ' The copy is skipped when the module was picked from editar itself, since it would be
             ' copied onto itself. Otherwise an existing zip of the same name is overwritten.
-            If Not carpetaDirect = Application.StartupPath & "\editar" Then
+            If Not carpetaDirect = IO.Path.Combine(Application.StartupPath, "editar") Then
 
                 My.Computer.FileSystem.CopyFile(OFD1.FileName, direct & fiom1.Name, True)
 

@@ -160,12 +160,12 @@ Partial Public Class Form1
                             Dim cxp, cyp As Integer
                             Dim cxg, cyg As Integer
 
-                            ruta_imagenI_vieja = lbl_Img1.Text.Replace("/", "\")
+                            ruta_imagenI_vieja = lbl_Img1.Text.Replace("/", IO.Path.DirectorySeparatorChar)
                             ' The stored name is relative to the folder holding the file named in
-                            ' txt_ruta, with forward slashes turned into backslashes, e.g.
-                            ' "img/p1.png" becomes "<that folder>\img\p1.png". A missing file
+                            ' txt_ruta, with forward slashes turned into the system's separator,
+                            ' e.g. "img/p1.png" becomes "<that folder>\img\p1.png" on Windows. A missing file
                             ' raises in FromFile and ends the load.
-                            picImg1.Image = New Bitmap(Image.FromFile(My.Computer.FileSystem.GetParentPath(txt_ruta.Text) & "\" & ruta_imagenI_vieja))
+                            picImg1.Image = New Bitmap(Image.FromFile(IO.Path.Combine(My.Computer.FileSystem.GetParentPath(txt_ruta.Text), ruta_imagenI_vieja)))
 
                             'CUADRO
                             '-------------------------------------------------------------------------------------------------
@@ -226,8 +226,8 @@ Partial Public Class Form1
                             Dim cxg, cyg As Integer
 
 
-                            ruta_imagenI_vieja = lbl_Img2.Text.Replace("/", "\")
-                            picImg2.Image = New Bitmap(Image.FromFile(My.Computer.FileSystem.GetParentPath(txt_ruta.Text) & "\" & ruta_imagenI_vieja))
+                            ruta_imagenI_vieja = lbl_Img2.Text.Replace("/", IO.Path.DirectorySeparatorChar)
+                            picImg2.Image = New Bitmap(Image.FromFile(IO.Path.Combine(My.Computer.FileSystem.GetParentPath(txt_ruta.Text), ruta_imagenI_vieja)))
 
                             'CUADRO
                             '-------------------------------------------------------------------------------------------------
@@ -267,8 +267,8 @@ Partial Public Class Form1
                             Dim cxp, cyp As Integer
                             Dim cxg, cyg As Integer
 
-                            ruta_imagenI_vieja = lbl_Img3.Text.Replace("/", "\")
-                            picImg3.Image = New Bitmap(Image.FromFile(My.Computer.FileSystem.GetParentPath(txt_ruta.Text) & "\" & ruta_imagenI_vieja))
+                            ruta_imagenI_vieja = lbl_Img3.Text.Replace("/", IO.Path.DirectorySeparatorChar)
+                            picImg3.Image = New Bitmap(Image.FromFile(IO.Path.Combine(My.Computer.FileSystem.GetParentPath(txt_ruta.Text), ruta_imagenI_vieja)))
 
                             'CUADRO
                             '-------------------------------------------------------------------------------------------------
@@ -307,8 +307,8 @@ Partial Public Class Form1
                             Dim cxp, cyp As Integer
                             Dim cxg, cyg As Integer
 
-                            ruta_imagenI_vieja = lbl_Img4.Text.Replace("/", "\")
-                            picImg4.Image = New Bitmap(Image.FromFile(My.Computer.FileSystem.GetParentPath(txt_ruta.Text) & "\" & ruta_imagenI_vieja))
+                            ruta_imagenI_vieja = lbl_Img4.Text.Replace("/", IO.Path.DirectorySeparatorChar)
+                            picImg4.Image = New Bitmap(Image.FromFile(IO.Path.Combine(My.Computer.FileSystem.GetParentPath(txt_ruta.Text), ruta_imagenI_vieja)))
 
                             'CUADRO
                             '-------------------------------------------------------------------------------------------------
@@ -348,8 +348,8 @@ Partial Public Class Form1
                             Dim cxp, cyp As Integer
                             Dim cxg, cyg As Integer
 
-                            ruta_imagenI_vieja = lbl_Img5.Text.Replace("/", "\")
-                            picImg5.Image = New Bitmap(Image.FromFile(My.Computer.FileSystem.GetParentPath(txt_ruta.Text) & "\" & ruta_imagenI_vieja))
+                            ruta_imagenI_vieja = lbl_Img5.Text.Replace("/", IO.Path.DirectorySeparatorChar)
+                            picImg5.Image = New Bitmap(Image.FromFile(IO.Path.Combine(My.Computer.FileSystem.GetParentPath(txt_ruta.Text), ruta_imagenI_vieja)))
 
                             'CUADRO
                             '-------------------------------------------------------------------------------------------------
@@ -389,8 +389,8 @@ Partial Public Class Form1
                             Dim cxp, cyp As Integer
                             Dim cxg, cyg As Integer
 
-                            ruta_imagenI_vieja = lbl_Img6.Text.Replace("/", "\")
-                            picImg6.Image = New Bitmap(Image.FromFile(My.Computer.FileSystem.GetParentPath(txt_ruta.Text) & "\" & ruta_imagenI_vieja))
+                            ruta_imagenI_vieja = lbl_Img6.Text.Replace("/", IO.Path.DirectorySeparatorChar)
+                            picImg6.Image = New Bitmap(Image.FromFile(IO.Path.Combine(My.Computer.FileSystem.GetParentPath(txt_ruta.Text), ruta_imagenI_vieja)))
 
                             'CUADRO
                             '-------------------------------------------------------------------------------------------------
@@ -429,8 +429,8 @@ Partial Public Class Form1
 
                             Dim cxp, cyp As Integer
                             Dim cxg, cyg As Integer
-                            ruta_imagenI_vieja = lbl_Img7.Text.Replace("/", "\")
-                            picImg7.Image = New Bitmap(Image.FromFile(My.Computer.FileSystem.GetParentPath(txt_ruta.Text) & "\" & ruta_imagenI_vieja))
+                            ruta_imagenI_vieja = lbl_Img7.Text.Replace("/", IO.Path.DirectorySeparatorChar)
+                            picImg7.Image = New Bitmap(Image.FromFile(IO.Path.Combine(My.Computer.FileSystem.GetParentPath(txt_ruta.Text), ruta_imagenI_vieja)))
 
                             'CUADRO
                             '-------------------------------------------------------------------------------------------------
@@ -469,8 +469,8 @@ Partial Public Class Form1
                             Dim cxp, cyp As Integer
                             Dim cxg, cyg As Integer
 
-                            ruta_imagenI_vieja = lbl_Img8.Text.Replace("/", "\")
-                            picImg8.Image = New Bitmap(Image.FromFile(My.Computer.FileSystem.GetParentPath(txt_ruta.Text) & "\" & ruta_imagenI_vieja))
+                            ruta_imagenI_vieja = lbl_Img8.Text.Replace("/", IO.Path.DirectorySeparatorChar)
+                            picImg8.Image = New Bitmap(Image.FromFile(IO.Path.Combine(My.Computer.FileSystem.GetParentPath(txt_ruta.Text), ruta_imagenI_vieja)))
 
                             'CUADRO
                             '-------------------------------------------------------------------------------------------------
@@ -508,8 +508,8 @@ Partial Public Class Form1
                             Dim cxp, cyp As Integer
                             Dim cxg, cyg As Integer
 
-                            ruta_imagenI_vieja = lbl_Img9.Text.Replace("/", "\")
-                            picImg9.Image = New Bitmap(Image.FromFile(My.Computer.FileSystem.GetParentPath(txt_ruta.Text) & "\" & ruta_imagenI_vieja))
+                            ruta_imagenI_vieja = lbl_Img9.Text.Replace("/", IO.Path.DirectorySeparatorChar)
+                            picImg9.Image = New Bitmap(Image.FromFile(IO.Path.Combine(My.Computer.FileSystem.GetParentPath(txt_ruta.Text), ruta_imagenI_vieja)))
 
                             'CUADRO
                             '-------------------------------------------------------------------------------------------------
@@ -548,8 +548,8 @@ Partial Public Class Form1
                             Dim cxp, cyp As Integer
                             Dim cxg, cyg As Integer
 
-                            ruta_imagenI_vieja = lbl_Img10.Text.Replace("/", "\")
-                            picImg10.Image = New Bitmap(Image.FromFile(My.Computer.FileSystem.GetParentPath(txt_ruta.Text) & "\" & ruta_imagenI_vieja))
+                            ruta_imagenI_vieja = lbl_Img10.Text.Replace("/", IO.Path.DirectorySeparatorChar)
+                            picImg10.Image = New Bitmap(Image.FromFile(IO.Path.Combine(My.Computer.FileSystem.GetParentPath(txt_ruta.Text), ruta_imagenI_vieja)))
 
                             'CUADRO
                             '-------------------------------------------------------------------------------------------------
@@ -590,8 +590,8 @@ Partial Public Class Form1
                             Dim cxp, cyp As Integer
                             Dim cxg, cyg As Integer
 
-                            ruta_imagenI_vieja = lbl_Img11.Text.Replace("/", "\")
-                            picImg11.Image = New Bitmap(Image.FromFile(My.Computer.FileSystem.GetParentPath(txt_ruta.Text) & "\" & ruta_imagenI_vieja))
+                            ruta_imagenI_vieja = lbl_Img11.Text.Replace("/", IO.Path.DirectorySeparatorChar)
+                            picImg11.Image = New Bitmap(Image.FromFile(IO.Path.Combine(My.Computer.FileSystem.GetParentPath(txt_ruta.Text), ruta_imagenI_vieja)))
 
                             'CUADRO
                             '-------------------------------------------------------------------------------------------------

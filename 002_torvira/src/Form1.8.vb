@@ -44,9 +44,9 @@ Partial Public Class Form1
                 ' comparison throws. The save then ends in the Catch before anything is written to
                 ' the XML.
                 If nodo_resp.Attributes.GetNamedItem("id").Value = cbo_tipoB.Text Then
-                    ' The Text attribute must already exist on the question. Item returns Nothing
+                    ' The Text attribute must already exist on the question. The lookup returns Nothing
                     ' for a missing attribute, and the assignment throws.
-                    nodo_resp.Attributes.Item("Text").Value = txt_preguntaB.Text
+                    nodo_resp.Attributes("Text").Value = txt_preguntaB.Text
 
                     ' Image slots map to children by position: slot n keeps its coordinates in
                     ' ChildNodes.Item(n - 1). Slot 1 only updates the first child and never
@@ -64,10 +64,10 @@ Partial Public Class Form1
                         nodo_resp.ChildNodes.Item(0).Attributes.GetNamedItem("cxg").Value = lbl_cxgImg1.Text
                         nodo_resp.ChildNodes.Item(0).Attributes.GetNamedItem("cyg").Value = lbl_cygImg1.Text
 
-                        ' A colon means the label holds a full Windows path with a drive letter,
-                        ' which happens for a newly picked file. Stored paths are built below with
-                        ' "/" and no drive, so an image already saved is not copied again.
-                        If lbl_Img1.Text.Contains(":") Then
+                        ' A rooted path (with a drive letter on Windows) means the label holds a
+                        ' newly picked file. Stored paths are built below with "/" relative to the
+                        ' quiz folder, so an image already saved is not copied again.
+                        If IO.Path.IsPathRooted(lbl_Img1.Text) Then
                             Dim r_i_n_I As String
                             ' Paths are built from the course file's folder plus
                             ' ruta_imagenI_vieja, not from this question. Example: txt_ruta =
@@ -92,7 +92,7 @@ Partial Public Class Form1
                             ruta_imag = ruta_imag & "/" & Extraer(lbl_Img1.Text, "\")
                             ' Image 1's path goes into the Image1 attribute of the question
                             ' element itself, not into a camino element.
-                            nodo_resp.Attributes.Item("Image1").Value = ruta_imag
+                            nodo_resp.Attributes("Image1").Value = ruta_imag
                             'para que al volver a guardar no duplique las capetas
                             lbl_Img1.Text = ruta_imag
                         End If
@@ -173,7 +173,7 @@ Partial Public Class Form1
                             nodo_resp.ChildNodes.Item(1).Attributes.GetNamedItem("cyg").Value = lbl_cygImg2.Text
                         End If
 
-                        If lbl_Img2.Text.Contains(":") Then
+                        If IO.Path.IsPathRooted(lbl_Img2.Text) Then
                             Dim r_i_n_I As String
                             r_i_n_I = My.Computer.FileSystem.GetParentPath(txt_ruta.Text) & "\" & ruta_imagenI_vieja
                             Dim r_i_n_d As String
@@ -244,7 +244,7 @@ Partial Public Class Form1
                             nodo_resp.ChildNodes.Item(2).Attributes.GetNamedItem("cxg").Value = lbl_cxgImg3.Text
                             nodo_resp.ChildNodes.Item(2).Attributes.GetNamedItem("cyg").Value = lbl_cygImg3.Text
                         End If
-                        If lbl_Img3.Text.Contains(":") Then
+                        If IO.Path.IsPathRooted(lbl_Img3.Text) Then
                             Dim r_i_n_I As String
                             r_i_n_I = My.Computer.FileSystem.GetParentPath(txt_ruta.Text) & "\" & ruta_imagenI_vieja
                             Dim r_i_n_d As String
@@ -312,7 +312,7 @@ Partial Public Class Form1
                             nodo_resp.ChildNodes.Item(3).Attributes.GetNamedItem("cxg").Value = lbl_cxgImg4.Text
                             nodo_resp.ChildNodes.Item(3).Attributes.GetNamedItem("cyg").Value = lbl_cygImg4.Text
                         End If
-                        If lbl_Img4.Text.Contains(":") Then
+                        If IO.Path.IsPathRooted(lbl_Img4.Text) Then
                             Dim r_i_n_I As String
                             r_i_n_I = My.Computer.FileSystem.GetParentPath(txt_ruta.Text) & "\" & ruta_imagenI_vieja
                             Dim r_i_n_d As String
@@ -380,7 +380,7 @@ Partial Public Class Form1
                             nodo_resp.ChildNodes.Item(4).Attributes.GetNamedItem("cxg").Value = lbl_cxgImg5.Text
                             nodo_resp.ChildNodes.Item(4).Attributes.GetNamedItem("cyg").Value = lbl_cygImg5.Text
                         End If
-                        If lbl_Img5.Text.Contains(":") Then
+                        If IO.Path.IsPathRooted(lbl_Img5.Text) Then
                             Dim r_i_n_I As String
                             r_i_n_I = My.Computer.FileSystem.GetParentPath(txt_ruta.Text) & "\" & ruta_imagenI_vieja
                             Dim r_i_n_d As String
@@ -448,7 +448,7 @@ Partial Public Class Form1
                             nodo_resp.ChildNodes.Item(5).Attributes.GetNamedItem("cxg").Value = lbl_cxgImg6.Text
                             nodo_resp.ChildNodes.Item(5).Attributes.GetNamedItem("cyg").Value = lbl_cygImg6.Text
                         End If
-                        If lbl_Img6.Text.Contains(":") Then
+                        If IO.Path.IsPathRooted(lbl_Img6.Text) Then
                             Dim r_i_n_I As String
                             r_i_n_I = My.Computer.FileSystem.GetParentPath(txt_ruta.Text) & "\" & ruta_imagenI_vieja
                             Dim r_i_n_d As String
@@ -516,7 +516,7 @@ Partial Public Class Form1
                             nodo_resp.ChildNodes.Item(6).Attributes.GetNamedItem("cxg").Value = lbl_cxgImg7.Text
                             nodo_resp.ChildNodes.Item(6).Attributes.GetNamedItem("cyg").Value = lbl_cygImg7.Text
                         End If
-                        If lbl_Img7.Text.Contains(":") Then
+                        If IO.Path.IsPathRooted(lbl_Img7.Text) Then
                             Dim r_i_n_I As String
                             r_i_n_I = My.Computer.FileSystem.GetParentPath(txt_ruta.Text) & "\" & ruta_imagenI_vieja
                             Dim r_i_n_d As String
@@ -584,7 +584,7 @@ Partial Public Class Form1
                             nodo_resp.ChildNodes.Item(7).Attributes.GetNamedItem("cxg").Value = lbl_cxgImg8.Text
                             nodo_resp.ChildNodes.Item(7).Attributes.GetNamedItem("cyg").Value = lbl_cygImg8.Text
                         End If
-                        If lbl_Img8.Text.Contains(":") Then
+                        If IO.Path.IsPathRooted(lbl_Img8.Text) Then
                             Dim r_i_n_I As String
                             r_i_n_I = My.Computer.FileSystem.GetParentPath(txt_ruta.Text) & "\" & ruta_imagenI_vieja
                             Dim r_i_n_d As String
@@ -652,7 +652,7 @@ Partial Public Class Form1
                             nodo_resp.ChildNodes.Item(8).Attributes.GetNamedItem("cxg").Value = lbl_cxgImg9.Text
                             nodo_resp.ChildNodes.Item(8).Attributes.GetNamedItem("cyg").Value = lbl_cygImg9.Text
                         End If
-                        If lbl_Img9.Text.Contains(":") Then
+                        If IO.Path.IsPathRooted(lbl_Img9.Text) Then
                             Dim r_i_n_I As String
                             r_i_n_I = My.Computer.FileSystem.GetParentPath(txt_ruta.Text) & "\" & ruta_imagenI_vieja
                             Dim r_i_n_d As String
@@ -721,7 +721,7 @@ Partial Public Class Form1
                             nodo_resp.ChildNodes.Item(9).Attributes.GetNamedItem("cxg").Value = lbl_cxgImg10.Text
                             nodo_resp.ChildNodes.Item(9).Attributes.GetNamedItem("cyg").Value = lbl_cygImg10.Text
                         End If
-                        If lbl_Img10.Text.Contains(":") Then
+                        If IO.Path.IsPathRooted(lbl_Img10.Text) Then
                             Dim r_i_n_I As String
                             r_i_n_I = My.Computer.FileSystem.GetParentPath(txt_ruta.Text) & "\" & ruta_imagenI_vieja
                             Dim r_i_n_d As String
@@ -792,7 +792,7 @@ Partial Public Class Form1
                             nodo_resp.ChildNodes.Item(10).Attributes.GetNamedItem("cxg").Value = lbl_cxgImg11.Text
                             nodo_resp.ChildNodes.Item(10).Attributes.GetNamedItem("cyg").Value = lbl_cygImg11.Text
                         End If
-                        If lbl_Img11.Text.Contains(":") Then
+                        If IO.Path.IsPathRooted(lbl_Img11.Text) Then
                             Dim r_i_n_I As String
                             r_i_n_I = My.Computer.FileSystem.GetParentPath(txt_ruta.Text) & "\" & ruta_imagenI_vieja
                             Dim r_i_n_d As String

@@ -553,6 +553,17 @@ Partial Public Class Form1
    End Sub
 
    ''' <summary>
+   ''' Starts the drag that MouseMove and MouseUp continue: the left button anchors the box at the
+   ''' pointer. One handler serves the eleven picture boxes, which share the box and the anchor.
+   ''' </summary>
+   Private Sub picImg_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles picImg1.MouseDown, picImg2.MouseDown, picImg3.MouseDown, picImg4.MouseDown, picImg5.MouseDown, picImg6.MouseDown, picImg7.MouseDown, picImg8.MouseDown, picImg9.MouseDown, picImg10.MouseDown, picImg11.MouseDown
+      If e.Button = Windows.Forms.MouseButtons.Left Then
+         IsMouseDown = True
+         SelectedObjPoint = e.Location
+      End If
+   End Sub
+
+   ''' <summary>
    ''' Ends the drag. Later moves no longer resize the box, which keeps its last size and is still
    ''' painted.
    ''' </summary>

@@ -1,0 +1,139 @@
+Imports System.Collections.Concurrent
+Imports System.Net
+Imports System.Reflection
+Imports System.Threading
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Runs every test body on one long-lived UI thread, as the programs run on theirs: the default
+''' form instances (My.Forms) belong to the thread that creates them.
+''' </summary>
+Public Module Ui
+    Private ReadOnly cola As New BlockingCollection(Of Action)
+    Private hilo As Thread
+
+    Public Sub Ejecutar(ByVal accion As Action)
+        SyncLock cola
+            If hilo Is Nothing Then
+                hilo = New Thread(Sub()
+                                      For Each a As Action In cola.GetConsumingEnumerable()
+                                          a()
+                                      Next
+                                  End Sub)
+                hilo.IsBackground = True
+                hilo.SetApartmentState(ApartmentState.STA)
+                hilo.Start()
+            End If
+        End SyncLock
+        Dim fallo As Exception = Nothing
+        Dim hecho As New ManualResetEventSlim
+        cola.Add(Sub()
+                     Try
+                         accion()
+                         Application.DoEvents()
+                     Catch ex As Exception
+                         fallo = ex
+                     Finally
+                         Dialogos.Parar()
+                         hecho.Set()
+                     End Try
+                 End Sub)
+        If Not hecho.Wait(30000) Then Throw New TimeoutException("UI thread")
+        If fallo IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(fallo).Throw()
+    End Sub
+
+    ''' <summary>Lets the form paint and its events run.</summary>
+    Public Sub Procesar()
+        For i As Integer = 1 To 5
+            Application.DoEvents()
+            Thread.Sleep(20)
+        Next
+    End Sub
+End Module
+
+''' <summary>
+''' Answers the modal dialogs that the next action opens. Mono's message boxes and file dialogs are
+''' managed forms in Application.OpenForms: a DialogResult answers the next message box (its text is
+''' kept in Mensajes), a String is typed as the file name of the next file dialog and accepted,
+''' Nothing cancels it. Message boxes with no answer left are closed with OK.
+''' </summary>
+Public Module Dialogos
+    Public ReadOnly Mensajes As New List(Of String)
+    Private ReadOnly respuestas As New Queue(Of Object)
+    Private ReadOnly atendidos As New HashSet(Of Form)
+    Private WithEvents temporizador As System.Windows.Forms.Timer
+
+    Public Sub Responder(ByVal ParamArray r As Object())
+        Mensajes.Clear()
+        respuestas.Clear()
+        For Each x As Object In r
+            respuestas.Enqueue(x)
+        Next
+        If temporizador Is Nothing Then temporizador = New System.Windows.Forms.Timer With {.Interval = 100}
+        temporizador.Start()
+    End Sub
+
+    Friend Sub Parar()
+        If temporizador IsNot Nothing Then temporizador.Stop()
+    End Sub
+
+    Private Sub Revisar(ByVal sender As Object, ByVal e As EventArgs) Handles temporizador.Tick
+        ' A dialog component reuses its form, so a form counts as answered only while it is shown.
+        atendidos.RemoveWhere(Function(x) Not x.Visible)
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If Not f.Modal OrElse atendidos.Contains(f) Then Continue For
+            Dim texto As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+            If texto IsNot Nothing Then
+                atendidos.Add(f)
+                Mensajes.Add(CStr(texto.GetValue(f)))
+                If respuestas.Count > 0 AndAlso TypeOf respuestas.Peek() Is DialogResult Then
+                    f.DialogResult = CType(respuestas.Dequeue(), DialogResult)
+                Else
+                    f.DialogResult = DialogResult.OK
+                End If
+            ElseIf respuestas.Count > 0 AndAlso Not TypeOf respuestas.Peek() Is DialogResult Then
+                atendidos.Add(f)
+                Dim nombre As String = CStr(respuestas.Dequeue())
+                If nombre Is Nothing Then
+                    f.DialogResult = DialogResult.Cancel
+                Else
+                    Dim combo As ComboBox = Controles(f).OfType(Of ComboBox).First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown)
+                    combo.Text = nombre
+                    CType(f.AcceptButton, Button).PerformClick()
+                End If
+            ElseIf respuestas.Count = 0 AndAlso f.GetType().Assembly Is GetType(Form).Assembly Then
+                ' An unexpected dialog (an error report, say) is recorded and closed, not waited on.
+                atendidos.Add(f)
+                Mensajes.Add(f.Text)
+                f.DialogResult = DialogResult.Cancel
+            End If
+        Next
+    End Sub
+
+    Public Function Controles(ByVal c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control).SelectMany(Function(h) {h}.Concat(Controles(h)))
+    End Function
+End Module
+
+''' <summary>Starts the content-server stand-in on a free port and sends the test's requests through it.</summary>
+Public Class Kappaweb
+    Implements IDisposable
+    Public ReadOnly Puerto As Integer
+    Private ReadOnly proceso As Process
+
+    Public Sub New()
+        Dim l As New Sockets.TcpListener(IPAddress.Loopback, 0)
+        l.Start()
+        Puerto = CType(l.LocalEndpoint, IPEndPoint).Port
+        l.Stop()
+        proceso = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(Application.StartupPath, "kappaweb.exe") & """ " & Puerto) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        proceso.StandardOutput.ReadLine()
+        WebRequest.DefaultWebProxy = New WebProxy("127.0.0.1", Puerto)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        proceso.Kill()
+        proceso.WaitForExit()
+    End Sub
+End Class

@@ -1,0 +1,208 @@
+Imports torvira
+
+Public Class EditorModuloTests
+
+    Friend Shared ReadOnly Property Editor As Form1
+        Get
+            Return torvira.My.MyProject.Forms.Form1
+        End Get
+    End Property
+
+    ''' <summary>A copy of the sample module under a name of its own, so each test unpacks anew.</summary>
+    Friend Shared Function CopiaDelModulo() As String
+        Dim origen As String = Path.Combine(Application.StartupPath, "www", "kappamodulos.example", "it-txartela", "itkappa", "modulos", "ofimatica.zip")
+        Dim carpeta As String = Path.Combine(Path.GetTempPath(), "tv" & Guid.NewGuid().ToString("N").Substring(0, 8))
+        Directory.CreateDirectory(carpeta)
+        Dim destino As String = Path.Combine(carpeta, Path.GetFileName(carpeta) & ".zip")
+        File.Copy(origen, destino)
+        Return destino
+    End Function
+
+    Friend Shared Sub AbrirModulo(ByVal f As Form1, ByVal zip As String)
+        f.Show()
+        Procesar()
+        Dialogos.Responder(zip)
+        f.btn_examinar.PerformClick()
+        Procesar()
+    End Sub
+
+    <Fact>
+    Public Sub AbrirModuloLoCopiaYDescomprimeEnEditar()
+        Ejecutar(Sub()
+                     Dim zip As String = CopiaDelModulo()
+                     AbrirModulo(Editor, zip)
+                     Dim nombre As String = Path.GetFileNameWithoutExtension(zip)
+                     Assert.True(File.Exists(Path.Combine(Application.StartupPath, "editar", nombre & ".zip")))
+                     Assert.EndsWith("ofimatica_tema1.xml", Editor.txt_ruta.Text)
+                     Assert.Equal("Módulo ofimatica", Editor.txt_nombre_mod.Text)
+                     Assert.Equal("Ane", Editor.txt_autor_mod.Text)
+                     Assert.True(Editor.Button2.Enabled)
+                 End Sub)
+    End Sub
+
+    Friend Shared Function Xml() As XmlDocument
+        Dim d As New XmlDocument
+        d.Load(Editor.archivoXML)
+        Return d
+    End Function
+
+    Friend Shared Function Pregunta(ByVal id As String) As XmlNode
+        Return Xml().SelectSingleNode("/course/module/level/question[@id='" & id & "']")
+    End Function
+
+    Friend Shared Sub Cargar(ByVal tipo As RadioButton)
+        tipo.Checked = True
+        Dialogos.Responder()
+        Editor.Button2.PerformClick()
+        Procesar()
+    End Sub
+
+    <Fact>
+    Public Sub AbrirUnZipSinProyectoOSinTemaNoEsUnModulo()
+        Ejecutar(Sub()
+                     For Each entrada As String In {"otro/a.txt", "project/configuracionDemoM1.xml"}
+                         Dim zip As String = Path.Combine(Path.GetTempPath(), "nm" & Guid.NewGuid().ToString("N").Substring(0, 8) & ".zip")
+                         Using z As New Ionic.Zip.ZipFile()
+                             z.AddEntry(entrada, "<configuracion />")
+                             z.Save(zip)
+                         End Using
+                         Editor.Show()
+                         Dialogos.Responder(zip)
+                         Editor.btn_examinar.PerformClick()
+                         Assert.Equal({"El archivo que intentas abrir no es un módulo compatible."}, Dialogos.Mensajes)
+                     Next
+                 End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AbrirDeNuevoElMismoModuloAvisaYEditaDesdeEditar()
+        Ejecutar(Sub()
+                     Dim zip As String = CopiaDelModulo()
+                     AbrirModulo(Editor, zip)
+                     ' Picked the second time from editar itself: it is not copied onto itself.
+                     Dim enEditar As String = Path.Combine(Application.StartupPath, "editar", Path.GetFileName(zip))
+                     Dialogos.Responder(enEditar)
+                     Editor.btn_examinar.PerformClick()
+                     Assert.Single(Dialogos.Mensajes)
+                     Assert.StartsWith("Ya existe la carpeta editar\" & Path.GetFileNameWithoutExtension(zip), Dialogos.Mensajes(0))
+                     Assert.EndsWith("ofimatica_tema1.xml", Editor.txt_ruta.Text)
+                 End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CargarPreguntasCMuestraLaPrimera()
+        Ejecutar(Sub()
+                     AbrirModulo(Editor, CopiaDelModulo())
+                     Cargar(Editor.opt_c)
+                     Assert.Equal({"1", "2"}, Editor.cbo_id.Items.Cast(Of String))
+                     Assert.Equal("¿Qué tecla copia?", Editor.txt_pregunta.Text)
+                     Assert.Equal("Ctrl+X", Editor.txt_resp3.Text)
+                     Assert.Equal("", Editor.txt_resp4.Text)
+                     Assert.Equal({True, False, False, False}, {Editor.chk1.Checked, Editor.chk2.Checked, Editor.chk3.Checked, Editor.chk4.Checked})
+                     Assert.Equal("2 Preguntas cargadas correctamente", Editor.ts_lbl_estado.Text)
+                 End Sub)
+    End Sub
+
+    <Theory>
+    <InlineData("3", False, False, True, False)>
+    <InlineData("2-4", False, True, False, True)>
+    <InlineData("1-2-4", True, True, False, True)>
+    <InlineData("1-2-3-4", True, True, True, True)>
+    <InlineData("12", False, False, False, False)>
+    Public Sub CorrectasMarcaLasCasillasSegunSuLongitud(ByVal correctas As String, ByVal c1 As Boolean, ByVal c2 As Boolean, ByVal c3 As Boolean, ByVal c4 As Boolean)
+        Ejecutar(Sub()
+                     AbrirModulo(Editor, CopiaDelModulo())
+                     Dim d As XmlDocument = Xml()
+                     d.SelectSingleNode("//question[@id='2']/camino").Attributes("correctas").Value = correctas
+                     d.Save(Editor.archivoXML)
+                     Cargar(Editor.opt_c)
+                     Editor.cbo_id.SelectedIndex = 1
+                     Assert.Equal({c1, c2, c3, c4}, {Editor.chk1.Checked, Editor.chk2.Checked, Editor.chk3.Checked, Editor.chk4.Checked})
+                 End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub GuardarPreguntaCEscribeTextoRespuestasYCorrectas()
+        Ejecutar(Sub()
+                     AbrirModulo(Editor, CopiaDelModulo())
+                     Cargar(Editor.opt_c)
+                     Editor.txt_pregunta.Text = "¿Qué atajo copia?"
+                     Editor.txt_resp1.Text = "Control+C"
+                     Editor.txt_resp4.Text = "Ctrl+Z"
+                     Editor.chk2.Checked = True
+                     Editor.chk4.Checked = True
+                     Dialogos.Responder()
+                     Editor.btn_guardarcambios.PerformClick()
+                     Assert.Equal({"Guardado correctamente"}, Dialogos.Mensajes)
+                     Dim q As XmlNode = Pregunta("1")
+                     Assert.Equal("¿Qué atajo copia?", q.Attributes("Text").Value)
+                     Assert.Equal("Control+C", q.FirstChild.Attributes("resp1").Value)
+                     Assert.Equal("Ctrl+Z", q.FirstChild.Attributes("resp4").Value)
+                     Assert.Equal("1-2-4", q.FirstChild.Attributes("correctas").Value)
+                 End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub NuevaPreguntaCSeAnadeConIdSiguienteYQuedaElegida()
+        Ejecutar(Sub()
+                     AbrirModulo(Editor, CopiaDelModulo())
+                     Cargar(Editor.opt_c)
+                     Dialogos.Responder()
+                     Editor.btn_nuevo.PerformClick()
+                     Procesar()
+                     Dim q As XmlNode = Pregunta("7")
+                     Assert.Equal("C", q.Attributes("type").Value)
+                     Assert.Equal("7", Editor.cbo_id.SelectedItem)
+                     Assert.Equal("pregunta", Editor.txt_pregunta.Text)
+                 End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub GuardarModuloEscribeNombreYAutorDespuesDeNModulo()
+        Ejecutar(Sub()
+                     AbrirModulo(Editor, CopiaDelModulo())
+                     Cargar(Editor.opt_c)
+                     File.WriteAllText(Editor.lbl_config_mod.Text, "<?xml version=""1.0"" encoding=""UTF-8""?><configuracion NModulo=""x"" Otro=""y"" />")
+                     Editor.txt_nombre_mod.Text = "Ofimática básica"
+                     Editor.txt_autor_mod.Text = "Miren"
+                     Dialogos.Responder()
+                     Editor.btn_guardar_mod.PerformClick()
+                     Assert.Equal({"Guardado correctamente"}, Dialogos.Mensajes)
+                     Dim config As New XmlDocument
+                     config.Load(Editor.lbl_config_mod.Text)
+                     Dim raiz As XmlElement = config.DocumentElement
+                     Assert.Equal({"NModulo", "Autor", "Otro"}, raiz.Attributes.Cast(Of XmlAttribute).Select(Function(a) a.Name))
+                     Assert.Equal("Ofimática básica", raiz.GetAttribute("NModulo"))
+                     Assert.Equal("Miren", raiz.GetAttribute("Autor"))
+                 End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub EmpaquetarBorraLosViejosYEscribeUnZipQueSeVuelveAAbrir()
+        Ejecutar(Sub()
+                     AbrirModulo(Editor, CopiaDelModulo())
+                     Dim imagenes As String = Path.Combine(Path.GetDirectoryName(Editor.archivoXML), "Imagenes")
+                     File.WriteAllText(Path.Combine(imagenes, "_viejoa.png"), "x")
+                     Dim destino As String = Path.Combine(Path.GetTempPath(), "pk" & Guid.NewGuid().ToString("N").Substring(0, 8) & ".zip")
+                     Dialogos.Responder(destino)
+                     Editor.ToolStripButton1_pack.PerformClick()
+                     Assert.Equal({"Guardado Correctamente"}, Dialogos.Mensajes)
+                     Assert.False(File.Exists(Path.Combine(imagenes, "_viejoa.png")))
+                     AbrirModulo(Editor, destino)
+                     Assert.EndsWith("ofimatica_tema1.xml", Editor.txt_ruta.Text)
+                     Assert.Contains(Path.GetFileNameWithoutExtension(destino), Editor.txt_ruta.Text)
+                 End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SalirConUnModuloAbiertoPreguntaYCancelarLoMantiene()
+        Ejecutar(Sub()
+                     AbrirModulo(Editor, CopiaDelModulo())
+                     Dialogos.Responder(DialogResult.Cancel)
+                     Editor.ToolStripButton2_salir.PerformClick()
+                     Assert.Equal({"¿Guardar el módulo antes de salir?"}, Dialogos.Mensajes)
+                     Assert.True(Editor.Visible)
+                 End Sub)
+    End Sub
+
+End Class
