@@ -67,6 +67,7 @@ Public Module Dialogos
     Public Sub Responder(ByVal ParamArray r As Object())
         Mensajes.Clear()
         respuestas.Clear()
+        atendidos.Clear()
         For Each x As Object In r
             respuestas.Enqueue(x)
         Next

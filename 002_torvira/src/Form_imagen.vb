@@ -112,7 +112,7 @@ Public Class Form_imagen
             RendirList = System.IO.Directory.GetDirectories(Application.StartupPath & "\plantillas\", "*.*", SearchOption.TopDirectoryOnly)
 
             For Each dir In RendirList
-                dir = dir.Substring(dir.LastIndexOf("\") + 1).ToString
+                dir = IO.Path.GetFileName(dir)
                 ToolStripcbo_plantillas.Items.Add(dir.ToString)
             Next
 
@@ -327,7 +327,7 @@ Public Class Form_imagen
                 imgGraph.DrawImage(newClone, 0, 0, cloneRect, GraphicsUnit.Pixel)
 
                 Dim d As String = My.Computer.FileSystem.SpecialDirectories.Temp
-                If Not d.EndsWith("\") Then d += "\"
+                If Not d.EndsWith(IO.Path.DirectorySeparatorChar) Then d += IO.Path.DirectorySeparatorChar
 
                 ' Form1.imgtipoB picks the target. False sends the crop to pb_tipoI. True sends it
                 ' to the slot matching TabControl2's tab, with indexes 0 to 10 mapping to picImg1
@@ -474,7 +474,7 @@ Public Class Form_imagen
 
         Dim dr As String = My.Computer.FileSystem.SpecialDirectories.Temp
         If My.Computer.Clipboard.ContainsImage = True Then
-            If Not dr.EndsWith("\") Then dr += "\"
+            If Not dr.EndsWith(IO.Path.DirectorySeparatorChar) Then dr += IO.Path.DirectorySeparatorChar
 
             ' The file name is unique only to the second, so two captures within one second share
             ' a path.
@@ -545,7 +545,7 @@ Public Class Form_imagen
             imgGraph.DrawImage(newClone, 0, 0, cloneRect, GraphicsUnit.Pixel)
 
             Dim d As String = My.Computer.FileSystem.SpecialDirectories.Temp
-            If Not d.EndsWith("\") Then d += "\"
+            If Not d.EndsWith(IO.Path.DirectorySeparatorChar) Then d += IO.Path.DirectorySeparatorChar
 
             If Form1.imgtipoB = False Then
                 Form1.pb_tipoI.Image = cropBitmap

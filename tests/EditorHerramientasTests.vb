@@ -1,0 +1,220 @@
+Imports System.Reflection
+Imports torvira
+Imports tests.EditorModuloTests
+
+Public Class EditorHerramientasTests
+
+    Private Shared ReadOnly Property Herramientas As Form_imagen
+        Get
+            Return torvira.My.MyProject.Forms.Form_imagen
+        End Get
+    End Property
+
+    Private Shared Function Dibujo(ByVal ancho As Integer, ByVal alto As Integer) As Bitmap
+        Dim b As New Bitmap(ancho, alto)
+        Using g As Graphics = Graphics.FromImage(b)
+            g.Clear(Color.White)
+            g.FillRectangle(Brushes.Red, 0, 0, ancho \ 2, alto)
+        End Using
+        Return b
+    End Function
+
+    Private Shared Sub Raton(ByVal c As Control, ByVal evento As String, ByVal x As Integer, ByVal y As Integer)
+        c.GetType().GetMethod(evento, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)})
+    End Sub
+
+    ''' <summary>
+    ''' Opens the image tools from the I tab with a picture opened from a file. (Mono 6.8 cannot read
+    ''' an image back from the clipboard, so paste, undo and screen captures are not run here.)
+    ''' </summary>
+    Private Shared Sub AbrirConImagen()
+        AbrirModulo(Editor, CopiaDelModulo())
+        Cargar(Editor.opt_i)
+        Clipboard.Clear()
+        Editor.btn_editarimagen.PerformClick()
+        Procesar()
+        Dim archivo As String = Path.Combine(Path.GetTempPath(), "ab" & Guid.NewGuid().ToString("N").Substring(0, 8) & ".png")
+        Dibujo(600, 400).Save(archivo, Imaging.ImageFormat.Png)
+        Dialogos.Responder(archivo)
+        Herramientas.ToolStripButton3.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub AyudaComoEmpezarDescargaElPdfEnAyuda()
+        Ejecutar(Sub()
+                     Dim pdf As String = Path.Combine(Application.StartupPath, "ayuda", "comoempezareditor.pdf")
+                     If File.Exists(pdf) Then File.Delete(pdf)
+                     Using New Kappaweb()
+                         Editor.Show()
+                         Dialogos.Responder()
+                         Editor.CómoEmpezarToolStripMenuItem.PerformClick()
+                     End Using
+                     Assert.StartsWith("%PDF", File.ReadAllText(pdf))
+                 End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub LaComprobacionDeConexionPasaPorElServidor()
+        Ejecutar(Sub()
+                     Using New Kappaweb()
+                         Assert.True(Editor.IsOnline())
+                     End Using
+                     Assert.False(Editor.IsOnline())
+                     Dialogos.Responder()
+                     Editor.DudasSugerenciasYFallosToolStripMenuItem.PerformClick()
+                     Assert.StartsWith("Falló la conexión a internet.", Dialogos.Mensajes.Single())
+                 End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub LasHerramientasSeAbrenJuntoAlEditorYLoSiguen()
+        Ejecutar(Sub()
+                     AbrirConImagen()
+                     Assert.True(Herramientas.Visible)
+                     Assert.Equal(Editor.Left - Herramientas.Width, Herramientas.Left)
+                     Editor.Left += 30
+                     Procesar()
+                     Assert.Equal(Editor.Left - Herramientas.Width, Herramientas.Left)
+                     Assert.Equal(Editor.Top, Herramientas.Top)
+                 End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AbrirAjustarYVoltearLaImagen()
+        Ejecutar(Sub()
+                     AbrirConImagen()
+                     Assert.Equal(New Size(600, 400), Herramientas.picClipB.Image.Size)
+                     Herramientas.btnEncajar.PerformClick()
+                     Assert.Equal(PictureBoxSizeMode.StretchImage, Herramientas.picClipB.SizeMode)
+                     Assert.Equal(Herramientas.panelPic.ClientSize, Herramientas.picClipB.Size)
+                     Herramientas.btnNormal.PerformClick()
+                     Assert.Equal(New Size(600, 400), Herramientas.picClipB.Size)
+                     Herramientas.VoltearHorizontalmenteToolStripMenuItem.PerformClick()
+                     Assert.Equal(Color.White.ToArgb(), CType(Herramientas.picClipB.Image, Bitmap).GetPixel(10, 10).ToArgb())
+                     Herramientas.ºALaDerechaToolStripMenuItem.PerformClick()
+                     Assert.Equal(New Size(400, 600), Herramientas.picClipB.Image.Size)
+                 End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub RecortarVaALaImagenDeLaPreguntaIOAlPasoBElegido()
+        Ejecutar(Sub()
+                     AbrirConImagen()
+                     Herramientas.btnSeleccion.PerformClick()
+                     Raton(Herramientas.picClipB, "OnMouseDown", 10, 10)
+                     Raton(Herramientas.picClipB, "OnMouseMove", 110, 60)
+                     Raton(Herramientas.picClipB, "OnMouseUp", 110, 60)
+                     Assert.Equal(New Size(100, 50), Editor.pb_tipoI.Image.Size)
+                     Assert.True(File.Exists(Editor.ruta_imagenI_nueva))
+                     ' From a B step the cut goes to that step's picture, with its file in the label.
+                     Cargar(Editor.opt_b)
+                     Editor.TabControl2.SelectedIndex = 2
+                     Editor.btn_Cap_Img1.PerformClick()
+                     Procesar()
+                     Herramientas.btnSeleccionAuto.PerformClick()
+                     Raton(Herramientas.picClipB, "OnMouseMove", 5, 5)
+                     Herramientas.GetType().GetMethod("picClipB_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Herramientas, {Herramientas.picClipB, EventArgs.Empty})
+                     Assert.Equal(New Size(440, 250), Editor.picImg3.Image.Size)
+                     Assert.True(File.Exists(Editor.lbl_Img3.Text))
+                 End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub RecuadroSeQuemaEnLaImagen()
+        Ejecutar(Sub()
+                     AbrirConImagen()
+                     Herramientas.btnRecuadro.PerformClick()
+                     Raton(Herramientas.picClipB, "OnMouseDown", 400, 100)
+                     Raton(Herramientas.picClipB, "OnMouseMove", 500, 200)
+                     Raton(Herramientas.picClipB, "OnMouseUp", 500, 200)
+                     Assert.Equal(Herramientas.ColorDialog1.Color.ToArgb(), CType(Herramientas.picClipB.Image, Bitmap).GetPixel(400, 150).ToArgb())
+                     Assert.Equal(Color.White.ToArgb(), CType(Herramientas.picClipB.Image, Bitmap).GetPixel(450, 150).ToArgb())
+                     Assert.True(Herramientas.btnDeshacer.Enabled)
+                 End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub GuardarCapturaSegunLaExtensionYAvisarAlCerrarSinGuardar()
+        Ejecutar(Sub()
+                     AbrirConImagen()
+                     Dim png As String = Path.Combine(Path.GetTempPath(), "gc" & Guid.NewGuid().ToString("N").Substring(0, 8) & ".png")
+                     Dim jpg As String = Path.ChangeExtension(png, ".jpg")
+                     For Each archivo As String In {png, jpg}
+                         Dialogos.Responder(archivo)
+                         Herramientas.btnGuardar.PerformClick()
+                     Next
+                     Assert.Equal(Imaging.ImageFormat.Png, Image.FromFile(png).RawFormat)
+                     Assert.Equal(Imaging.ImageFormat.Jpeg, Image.FromFile(jpg).RawFormat)
+                     Herramientas.Guardado = False
+                     Dialogos.Responder(DialogResult.No)
+                     Herramientas.Close()
+                     Assert.StartsWith("La imagen no se ha guardado.", Dialogos.Mensajes.Single())
+                 End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PlantillasSeDescarganDelServidorYSeListan()
+        Ejecutar(Sub()
+                     Dim carpeta As String = Path.Combine(Application.StartupPath, "plantillas")
+                     If Directory.Exists(carpeta) Then Directory.Delete(carpeta, True)
+                     Directory.CreateDirectory(carpeta)
+                     AbrirConImagen()
+                     Using New Kappaweb()
+                         Herramientas.ToolStripbtn_descargar_plantilla.PerformClick()
+                         Procesar()
+                         Dim lista As Form_plantillas = torvira.My.MyProject.Forms.Form_plantillas
+                         Assert.Equal({"basicas.zip"}, lista.lst_plantillas.Items.Cast(Of String))
+                         lista.lst_plantillas.SelectedIndex = 0
+                         Dialogos.Responder()
+                         lista.btn_descargar.PerformClick()
+                         lista.Close()
+                     End Using
+                     Assert.Equal({"basicas"}, Herramientas.ToolStripcbo_plantillas.Items.Cast(Of String))
+                     Herramientas.ToolStripcbo_plantillas.SelectedIndex = 0
+                     Assert.Equal(2, Herramientas.ToolStripcbo_imgplantilla.Items.Count)
+                     Herramientas.ToolStripcbo_imgplantilla.SelectedIndex = 0
+                     Assert.Equal(New Size(440, 250), Herramientas.picClipB.Image.Size)
+                 End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AcercaDeMuestraTituloYVersionYSeCierra()
+        Ejecutar(Sub()
+                     Editor.Show()
+                     Editor.AcercaDeToolStripMenuItem.PerformClick()
+                     Dim acerca As Formabout = torvira.My.MyProject.Forms.Formabout
+                     Assert.True(acerca.Visible)
+                     Assert.Equal(torvira.My.MyProject.Application.Info.Title, acerca.lbl_titulo.Text)
+                     Assert.Equal("Versión " & torvira.My.MyProject.Application.Info.Version.ToString(), acerca.lbl_version.Text)
+                     acerca.btn_cerrar.PerformClick()
+                     Assert.False(acerca.Visible)
+                 End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CompartirAdmiteSoloZipsDeHastaDosMegas()
+        Ejecutar(Sub()
+                     Dim compartir As ftpupload = torvira.My.MyProject.Forms.ftpupload
+                     compartir.Show()
+                     Dim zip As String = CopiaDelModulo()
+                     Dialogos.Responder(zip)
+                     compartir.Button1.PerformClick()
+                     Assert.True(compartir.btnUpload.Enabled)
+                     Dim grande As String = Path.ChangeExtension(zip, ".grande.zip")
+                     File.WriteAllBytes(grande, New Byte(2097152) {})
+                     Dialogos.Responder(grande)
+                     compartir.Button1.PerformClick()
+                     Assert.StartsWith("Archivo más grande de 2 MBs.", Dialogos.Mensajes.Single())
+                     Assert.False(compartir.btnUpload.Enabled)
+                     Dim texto As String = Path.ChangeExtension(zip, ".txt")
+                     File.WriteAllText(texto, "x")
+                     compartir.newFile.Filter = ""
+                     Dialogos.Responder(texto)
+                     compartir.Button1.PerformClick()
+                     Assert.Equal({"Solo se admiten módulos IT Txartela en formato ZIP"}, Dialogos.Mensajes)
+                     Assert.False(compartir.btnUpload.Enabled)
+                     compartir.Hide()
+                 End Sub)
+    End Sub
+
+End Class
