@@ -165,6 +165,8 @@ Public Class EditorModuloTests
                      File.WriteAllText(Editor.lbl_config_mod.Text, "<?xml version=""1.0"" encoding=""UTF-8""?><configuracion NModulo=""x"" Otro=""y"" />")
                      Editor.txt_nombre_mod.Text = "Ofimática básica"
                      Editor.txt_autor_mod.Text = "Miren"
+                     Editor.TabControl1.SelectedIndex = 0
+                     Procesar()
                      Dialogos.Responder()
                      Editor.btn_guardar_mod.PerformClick()
                      Assert.Equal({"Guardado correctamente"}, Dialogos.Mensajes)

@@ -183,6 +183,8 @@ Public Class descargamodulos
         If Caracter = "." And InStr(Path, Caracter) = 0 Then
             Exit Function
         End If
+        ' "\" stands for the system's folder separator, so paths split the same on every system.
+        If Caracter = "\" Then Path = Path.Replace(System.IO.Path.DirectorySeparatorChar, "\"c)
         Return (Microsoft.VisualBasic.Right(Path, Len(Path) - InStrRev(Path, Caracter)))
     End Function
 
@@ -516,7 +518,7 @@ Public Class descargamodulos
     End Sub
 
     Private Function RutaEnModulos(ByVal nombre As String) As String
-        Dim baseDir As String = Path.GetFullPath(System.Windows.Forms.Application.StartupPath & "\Modulos").TrimEnd(Path.DirectorySeparatorChar) & Path.DirectorySeparatorChar
+        Dim baseDir As String = Path.GetFullPath(Path.Combine(System.Windows.Forms.Application.StartupPath, "modulos")).TrimEnd(Path.DirectorySeparatorChar) & Path.DirectorySeparatorChar
         Dim destino As String = Path.GetFullPath(Path.Combine(baseDir, nombre))
         If Not destino.StartsWith(baseDir, StringComparison.OrdinalIgnoreCase) OrElse destino.Length = baseDir.Length Then
             Return Nothing
