@@ -3,6 +3,8 @@ Public Class ArranqueTests
     <Fact>
     Public Sub ElEditorAbreSuVentanaConRecursosYPestanas()
         Ejecutar(Sub()
+                     ' A new default instance, as the program creates it at start.
+                     torvira.My.MyProject.Forms.Form1 = Nothing
                      Dim editor As torvira.Form1 = torvira.My.MyProject.Forms.Form1
                      editor.Show()
                      Procesar()
