@@ -20,4 +20,4 @@ if [ -z "${DISPLAY:-}" ]; then
 fi
 trap 'kill $pids 2>/dev/null' EXIT
 sleep 1
-MONO_IOMAP=all http_proxy=http://127.0.0.1:$port mono "$exe"
+FONTCONFIG_FILE="$PWD/fonts.conf" MONO_IOMAP=all http_proxy=http://127.0.0.1:$port mono "$exe"

@@ -4,11 +4,12 @@
 set -eu
 cd "$(dirname "$0")"
 missing=""
-for p in mono-complete xvfb libgdiplus; do dpkg -s "$p" >/dev/null 2>&1 || missing="$missing $p"; done
+for p in mono-complete xvfb libgdiplus fonts-liberation; do dpkg -s "$p" >/dev/null 2>&1 || missing="$missing $p"; done
 if [ -n "$missing" ]; then
   apt-get update -qq && DEBIAN_FRONTEND=noninteractive apt-get install -y -qq $missing >/dev/null
 fi
 dotnet build tests/tests.vbproj -nologo -v q
+export FONTCONFIG_FILE="$PWD/fonts.conf"
 if [ -z "${DISPLAY:-}" ]; then
   Xvfb :97 -screen 0 1280x1024x24 >/dev/null 2>&1 & xvfb=$!
   trap 'kill $xvfb' EXIT
