@@ -112,7 +112,6 @@ Public Class EditorImagenTests
                      Raton(Editor.picImg4, "OnMouseDown", 120, 90)
                      Raton(Editor.picImg4, "OnMouseMove", 20, 30)
                      Raton(Editor.picImg4, "OnMouseUp", 20, 30)
-                     Procesar()
                      Assert.Equal({"20", "30", "120", "90"}, {Editor.lbl_cxpImg4.Text, Editor.lbl_cypImg4.Text, Editor.lbl_cxgImg4.Text, Editor.lbl_cygImg4.Text})
                      Editor.txt_preguntaB.Text = "Guarda el archivo"
                      Dialogos.Responder()

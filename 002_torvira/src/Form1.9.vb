@@ -348,9 +348,8 @@ Partial Public Class Form1
             SelectionBoxObj.Y = SelectedObjPoint.Y
             SelectionBoxObj.Height = e.Y - SelectedObjPoint.Y
          End If
-         ' Refresh repaints the form and its child controls. That raises the picture boxes' Paint,
-         ' which draws the box.
-         Refresh()
+         ' Refreshing the picture box under the pointer raises its Paint, which draws the box.
+         CType(sender, Control).Refresh()
       End If
    End Sub
 
@@ -374,7 +373,7 @@ Partial Public Class Form1
             SelectionBoxObj.Y = SelectedObjPoint.Y
             SelectionBoxObj.Height = e.Y - SelectedObjPoint.Y
          End If
-         Refresh()
+         CType(sender, Control).Refresh()
       End If
    End Sub
 
@@ -394,7 +393,7 @@ Partial Public Class Form1
             SelectionBoxObj.Y = SelectedObjPoint.Y
             SelectionBoxObj.Height = e.Y - SelectedObjPoint.Y
          End If
-         Refresh()
+         CType(sender, Control).Refresh()
       End If
    End Sub
 
@@ -414,7 +413,7 @@ Partial Public Class Form1
             SelectionBoxObj.Y = SelectedObjPoint.Y
             SelectionBoxObj.Height = e.Y - SelectedObjPoint.Y
          End If
-         Refresh()
+         CType(sender, Control).Refresh()
       End If
    End Sub
 
@@ -434,7 +433,7 @@ Partial Public Class Form1
             SelectionBoxObj.Y = SelectedObjPoint.Y
             SelectionBoxObj.Height = e.Y - SelectedObjPoint.Y
          End If
-         Refresh()
+         CType(sender, Control).Refresh()
       End If
    End Sub
    Private Sub Picimg6_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles picImg6.MouseMove
@@ -453,7 +452,7 @@ Partial Public Class Form1
             SelectionBoxObj.Y = SelectedObjPoint.Y
             SelectionBoxObj.Height = e.Y - SelectedObjPoint.Y
          End If
-         Refresh()
+         CType(sender, Control).Refresh()
       End If
    End Sub
    Private Sub Picimg7_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles picImg7.MouseMove
@@ -472,7 +471,7 @@ Partial Public Class Form1
             SelectionBoxObj.Y = SelectedObjPoint.Y
             SelectionBoxObj.Height = e.Y - SelectedObjPoint.Y
          End If
-         Refresh()
+         CType(sender, Control).Refresh()
       End If
    End Sub
    Private Sub Picimg8_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles picImg8.MouseMove
@@ -491,7 +490,7 @@ Partial Public Class Form1
             SelectionBoxObj.Y = SelectedObjPoint.Y
             SelectionBoxObj.Height = e.Y - SelectedObjPoint.Y
          End If
-         Refresh()
+         CType(sender, Control).Refresh()
       End If
    End Sub
    Private Sub Picimg9_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles picImg9.MouseMove
@@ -510,7 +509,7 @@ Partial Public Class Form1
             SelectionBoxObj.Y = SelectedObjPoint.Y
             SelectionBoxObj.Height = e.Y - SelectedObjPoint.Y
          End If
-         Refresh()
+         CType(sender, Control).Refresh()
       End If
    End Sub
    Private Sub Picimg10_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles picImg10.MouseMove
@@ -529,7 +528,7 @@ Partial Public Class Form1
             SelectionBoxObj.Y = SelectedObjPoint.Y
             SelectionBoxObj.Height = e.Y - SelectedObjPoint.Y
          End If
-         Refresh()
+         CType(sender, Control).Refresh()
       End If
    End Sub
    Private Sub Picimg11_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles picImg11.MouseMove
@@ -548,7 +547,7 @@ Partial Public Class Form1
             SelectionBoxObj.Y = SelectedObjPoint.Y
             SelectionBoxObj.Height = e.Y - SelectedObjPoint.Y
          End If
-         Refresh()
+         CType(sender, Control).Refresh()
       End If
    End Sub
 
