@@ -56,6 +56,14 @@ Public Class GestorTests
     <Fact>
     Public Sub AbrirElGestorPreparaElInicioYListaLosModulosLocales()
         Ejecutar(Sub()
+                     ' First run: no modulos\ yet; it is created without an error message.
+                     If Directory.Exists(Modulos) Then Directory.Delete(Modulos, True)
+                     Inicio.Show()
+                     Dialogos.Responder()
+                     Inicio.GestorDeMódulosToolStripMenuItem.PerformClick()
+                     Assert.Empty(Dialogos.Mensajes)
+                     Assert.True(Directory.Exists(Modulos))
+                     Gestor.Close()
                      AbrirGestor()
                      Assert.True(Gestor.Visible)
                      Assert.True(Inicio.list2.Columns.Count > 0)

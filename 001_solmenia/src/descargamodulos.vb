@@ -108,6 +108,12 @@ Public Class descargamodulos
         Form1.chk_resp4.Visible = False
 
 
+        ' The folder is created first, so its subfolders can be listed on the first run too.
+        Dim carpeta = System.Windows.Forms.Application.StartupPath + "\modulos"
+        If Not System.IO.Directory.Exists(carpeta) Then
+            My.Computer.FileSystem.CreateDirectory(carpeta)
+        End If
+
         Dim Directorio As String = System.Windows.Forms.Application.StartupPath + "\modulos"
 
         Try
@@ -143,11 +149,6 @@ Public Class descargamodulos
         End With
         ListView2.Items.Clear()
 
-
-        Dim carpeta = System.Windows.Forms.Application.StartupPath + "\modulos"
-        If Not System.IO.Directory.Exists(carpeta) Then
-            My.Computer.FileSystem.CreateDirectory(carpeta)
-        End If
 
         llenarlistview1()
         btn_descargarseleccionados.Enabled = False
