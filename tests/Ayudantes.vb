@@ -43,6 +43,16 @@ Public Module Ui
         If fallo IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(fallo).Throw()
     End Sub
 
+    ''' <summary>A new path in the temp folder: prefix, eight random characters, extension.</summary>
+    Public Function Temporal(ByVal prefijo As String, ByVal extension As String) As String
+        Return Path.Combine(Path.GetTempPath(), prefijo & Guid.NewGuid().ToString("N").Substring(0, 8) & extension)
+    End Function
+
+    ''' <summary>Raises a left-button mouse event (OnMouseDown, OnMouseMove, OnMouseUp) on a control.</summary>
+    Public Sub Raton(ByVal c As Control, ByVal evento As String, ByVal x As Integer, ByVal y As Integer)
+        c.GetType().GetMethod(evento, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)})
+    End Sub
+
     ''' <summary>Lets the form paint and its events run.</summary>
     Public Sub Procesar()
         For i As Integer = 1 To 5

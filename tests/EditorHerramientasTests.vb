@@ -19,10 +19,6 @@ Public Class EditorHerramientasTests
         Return b
     End Function
 
-    Private Shared Sub Raton(ByVal c As Control, ByVal evento As String, ByVal x As Integer, ByVal y As Integer)
-        c.GetType().GetMethod(evento, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)})
-    End Sub
-
     ''' <summary>
     ''' Opens the image tools from the I tab with a picture opened from a file. (Mono 6.8 cannot read
     ''' an image back from the clipboard, so paste, undo and screen captures are not run here.)
@@ -33,7 +29,7 @@ Public Class EditorHerramientasTests
         Clipboard.Clear()
         Editor.btn_editarimagen.PerformClick()
         Procesar()
-        Dim archivo As String = Path.Combine(Path.GetTempPath(), "ab" & Guid.NewGuid().ToString("N").Substring(0, 8) & ".png")
+        Dim archivo As String = Temporal("ab", ".png")
         Dibujo(600, 400).Save(archivo, Imaging.ImageFormat.Png)
         Dialogos.Responder(archivo)
         Herramientas.ToolStripButton3.PerformClick()
@@ -137,7 +133,7 @@ Public Class EditorHerramientasTests
     Public Sub GuardarCapturaSegunLaExtensionYAvisarAlCerrarSinGuardar()
         Ejecutar(Sub()
                      AbrirConImagen()
-                     Dim png As String = Path.Combine(Path.GetTempPath(), "gc" & Guid.NewGuid().ToString("N").Substring(0, 8) & ".png")
+                     Dim png As String = Temporal("gc", ".png")
                      Dim jpg As String = Path.ChangeExtension(png, ".jpg")
                      For Each archivo As String In {png, jpg}
                          Dialogos.Responder(archivo)

@@ -1,11 +1,10 @@
-Imports System.Reflection
 Imports torvira
 Imports tests.EditorModuloTests
 
 Public Class EditorImagenTests
 
     Private Shared Function Imagen(ByVal nombreColor As String) As String
-        Dim ruta As String = Path.Combine(Path.GetTempPath(), "img" & Guid.NewGuid().ToString("N").Substring(0, 8) & ".png")
+        Dim ruta As String = Temporal("img", ".png")
         Using b As New Bitmap(400, 250)
             Using g As Graphics = Graphics.FromImage(b)
                 g.Clear(Color.FromName(nombreColor))
@@ -18,10 +17,6 @@ Public Class EditorImagenTests
     Private Shared Function Carpeta() As String
         Return Path.Combine(Path.GetDirectoryName(Editor.archivoXML), "Imagenes", "ofimatica_tema1")
     End Function
-
-    Private Shared Sub Raton(ByVal c As Control, ByVal evento As String, ByVal x As Integer, ByVal y As Integer)
-        c.GetType().GetMethod(evento, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)})
-    End Sub
 
     <Fact>
     Public Sub CargarPreguntasIMuestraLaImagenYLasCorrectas()

@@ -11,7 +11,7 @@ Public Class EditorModuloTests
     ''' <summary>A copy of the sample module under a name of its own, so each test unpacks anew.</summary>
     Friend Shared Function CopiaDelModulo() As String
         Dim origen As String = Path.Combine(Application.StartupPath, "www", "kappamodulos.example", "it-txartela", "itkappa", "modulos", "ofimatica.zip")
-        Dim carpeta As String = Path.Combine(Path.GetTempPath(), "tv" & Guid.NewGuid().ToString("N").Substring(0, 8))
+        Dim carpeta As String = Temporal("tv", "")
         Directory.CreateDirectory(carpeta)
         Dim destino As String = Path.Combine(carpeta, Path.GetFileName(carpeta) & ".zip")
         File.Copy(origen, destino)
@@ -61,7 +61,7 @@ Public Class EditorModuloTests
     Public Sub AbrirUnZipSinProyectoOSinTemaNoEsUnModulo()
         Ejecutar(Sub()
                      For Each entrada As String In {"otro/a.txt", "project/configuracionDemoM1.xml"}
-                         Dim zip As String = Path.Combine(Path.GetTempPath(), "nm" & Guid.NewGuid().ToString("N").Substring(0, 8) & ".zip")
+                         Dim zip As String = Temporal("nm", ".zip")
                          Using z As New Ionic.Zip.ZipFile()
                              z.AddEntry(entrada, "<configuracion />")
                              z.Save(zip)
@@ -185,7 +185,7 @@ Public Class EditorModuloTests
                      AbrirModulo(Editor, CopiaDelModulo())
                      Dim imagenes As String = Path.Combine(Path.GetDirectoryName(Editor.archivoXML), "Imagenes")
                      File.WriteAllText(Path.Combine(imagenes, "_viejoa.png"), "x")
-                     Dim destino As String = Path.Combine(Path.GetTempPath(), "pk" & Guid.NewGuid().ToString("N").Substring(0, 8) & ".zip")
+                     Dim destino As String = Temporal("pk", ".zip")
                      Dialogos.Responder(destino)
                      Editor.ToolStripButton1_pack.PerformClick()
                      Assert.Equal({"Guardado Correctamente"}, Dialogos.Mensajes)

@@ -255,8 +255,8 @@ Partial Public Class Form1
                         lbl_ruta_imagenI.Text = xmlNode.Attributes.GetNamedItem("Image1").Value
                         ' Image1 is stored with forward slashes, relative to the quiz file's
                         ' folder. For example, "img/p1.jpg" becomes "img\p1.jpg" (the system's
-                        ' separator) and is joined to the folder holding txt_ruta.Text. ruta_imagenI_vieja keeps it for the
-                        ' rename on save.
+                        ' separator) and is joined to the folder holding txt_ruta.Text.
+                        ' ruta_imagenI_vieja keeps it for the rename on save.
                         ruta_imagenI_vieja = lbl_ruta_imagenI.Text.Replace("/", IO.Path.DirectorySeparatorChar)
 
                         pb_tipoI.Image = New Bitmap(Image.FromFile(IO.Path.Combine(My.Computer.FileSystem.GetParentPath(txt_ruta.Text), ruta_imagenI_vieja)))

@@ -163,8 +163,8 @@ Partial Public Class Form1
                             ruta_imagenI_vieja = lbl_Img1.Text.Replace("/", IO.Path.DirectorySeparatorChar)
                             ' The stored name is relative to the folder holding the file named in
                             ' txt_ruta, with forward slashes turned into the system's separator,
-                            ' e.g. "img/p1.png" becomes "<that folder>\img\p1.png" on Windows. A missing file
-                            ' raises in FromFile and ends the load.
+                            ' e.g. "img/p1.png" becomes "<that folder>\img\p1.png" on Windows. A
+                            ' missing file raises in FromFile and ends the load.
                             picImg1.Image = New Bitmap(Image.FromFile(IO.Path.Combine(My.Computer.FileSystem.GetParentPath(txt_ruta.Text), ruta_imagenI_vieja)))
 
                             'CUADRO
