@@ -50,6 +50,15 @@ Public Class EditorImagenTests
                      Assert.Equal("Imagenes/ofimatica_tema1/" & Path.GetFileName(nueva), q.Attributes("Image1").Value)
                      Assert.Equal("Ninguno", q.FirstChild.Attributes("resp4").Value)
                      Assert.Equal("2-3", q.FirstChild.Attributes("correctas").Value)
+                     ' A second change renames the picture the first one put in.
+                     Dim otra As String = Imagen("Blue")
+                     Dialogos.Responder(otra)
+                     Editor.btn_rutaI.PerformClick()
+                     Dialogos.Responder()
+                     Editor.btn_guardarcambiosI.PerformClick()
+                     Assert.Equal({"Guardado correctamente"}, Dialogos.Mensajes)
+                     Assert.True(File.Exists(Path.Combine(Carpeta(), "_viejo" & Path.GetFileName(nueva))))
+                     Assert.Equal("Imagenes/ofimatica_tema1/" & Path.GetFileName(otra), Pregunta("3").Attributes("Image1").Value)
                  End Sub)
     End Sub
 

@@ -87,7 +87,8 @@ Partial Public Class Form1
             Dim j As Integer = 0
             ' Old image copies named "_viejo*" are deleted before the dialog opens, so they stay
             ' out of the archive and are gone even if the user cancels.
-            For Each filename In My.Computer.FileSystem.GetFiles(origen, FileIO.SearchOption.SearchTopLevelOnly, "_viejo*")
+            ' They sit beside the pictures they replaced, in the subfolders of Imagenes\.
+            For Each filename In My.Computer.FileSystem.GetFiles(origen, FileIO.SearchOption.SearchAllSubDirectories, "_viejo*")
                 j += 1
                 My.Computer.FileSystem.DeleteFile(filename)
             Next

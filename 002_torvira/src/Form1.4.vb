@@ -417,6 +417,8 @@ Partial Public Class Form1
                         xmlNode.Attributes("Image1").Value = ruta_completa
                         'Actualizamos ruta en el label
                         lbl_ruta_imagenI.Text = ruta_completa
+                        ' The picture now in use is the one a later change renames.
+                        ruta_imagenI_vieja = ruta_completa.Replace("/", IO.Path.DirectorySeparatorChar)
                         'Evitar que vuelva a entrar en el acceso
                         ruta_imagenI_nueva = ""
                     End If
