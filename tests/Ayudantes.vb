@@ -53,6 +53,18 @@ Public Module Ui
         c.GetType().GetMethod(evento, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)})
     End Sub
 
+    ''' <summary>The colour shown on screen at a point of a control, once it has painted.</summary>
+    Public Function EnPantalla(ByVal c As Control, ByVal x As Integer, ByVal y As Integer) As Color
+        c.Refresh()
+        Procesar()
+        Using b As New Bitmap(1, 1)
+            Using g As Graphics = Graphics.FromImage(b)
+                g.CopyFromScreen(c.PointToScreen(New Point(x, y)), Point.Empty, New Size(1, 1))
+            End Using
+            Return b.GetPixel(0, 0)
+        End Using
+    End Function
+
     ''' <summary>Lets the form paint and its events run.</summary>
     Public Sub Procesar()
         For i As Integer = 1 To 5

@@ -14,7 +14,7 @@ Public Class EditorHerramientasTests
         Dim b As New Bitmap(ancho, alto)
         Using g As Graphics = Graphics.FromImage(b)
             g.Clear(Color.White)
-            g.FillRectangle(Brushes.Red, 0, 0, ancho \ 2, alto)
+            g.FillRectangle(Brushes.Red, 0, 0, ancho \ 2, alto \ 2)
         End Using
         Return b
     End Function
@@ -76,7 +76,7 @@ Public Class EditorHerramientasTests
     End Sub
 
     <Fact>
-    Public Sub AbrirAjustarYVoltearLaImagen()
+    Public Sub AbrirAjustarLaImagen()
         Ejecutar(Sub()
                      AbrirConImagen()
                      Assert.Equal(New Size(600, 400), Herramientas.picClipB.Image.Size)
@@ -85,10 +85,21 @@ Public Class EditorHerramientasTests
                      Assert.Equal(Herramientas.panelPic.ClientSize, Herramientas.picClipB.Size)
                      Herramientas.btnNormal.PerformClick()
                      Assert.Equal(New Size(600, 400), Herramientas.picClipB.Size)
+                 End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub VoltearYGirarLaImagen()
+        Ejecutar(Sub()
+                     AbrirConImagen()
+                     Dim imagen As Func(Of Bitmap) = Function() CType(Herramientas.picClipB.Image, Bitmap)
                      Herramientas.VoltearHorizontalmenteToolStripMenuItem.PerformClick()
-                     Assert.Equal(Color.White.ToArgb(), CType(Herramientas.picClipB.Image, Bitmap).GetPixel(10, 10).ToArgb())
+                     Assert.Equal({Color.White.ToArgb(), Color.Red.ToArgb()}, {imagen().GetPixel(10, 10).ToArgb(), imagen().GetPixel(590, 10).ToArgb()})
+                     Herramientas.VoltearVerticalmenteToolStripMenuItem.PerformClick()
+                     Assert.Equal({Color.White.ToArgb(), Color.Red.ToArgb()}, {imagen().GetPixel(590, 10).ToArgb(), imagen().GetPixel(590, 390).ToArgb()})
                      Herramientas.ºALaDerechaToolStripMenuItem.PerformClick()
-                     Assert.Equal(New Size(400, 600), Herramientas.picClipB.Image.Size)
+                     Assert.Equal(New Size(400, 600), imagen().Size)
+                     Assert.Equal(Color.Red.ToArgb(), imagen().GetPixel(10, 590).ToArgb())
                  End Sub)
     End Sub
 

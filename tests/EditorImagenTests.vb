@@ -109,10 +109,14 @@ Public Class EditorImagenTests
                      Cargar(Editor.opt_b)
                      Editor.TabControl2.SelectedIndex = 3
                      Procesar()
-                     Dim nueva As String = Imagen("Green")
+                     ' A JPEG larger than the step's box, which shows it from the corner.
+                     Dim nueva As String = Temporal("img", ".jpg")
+                     Image.FromFile(Imagen("Green")).GetThumbnailImage(600, 400, Nothing, IntPtr.Zero).Save(nueva, Imaging.ImageFormat.Jpeg)
                      Dialogos.Responder(nueva)
                      Editor.btn_Sel_Img1.PerformClick()
                      Assert.Equal(nueva, Editor.lbl_Img4.Text)
+                     Dim visto As Color = EnPantalla(Editor.picImg4, 220, 125)
+                     Assert.True(visto.R < 60 And visto.G > 100, visto.ToString())
                      Raton(Editor.picImg4, "OnMouseDown", 120, 90)
                      Raton(Editor.picImg4, "OnMouseMove", 20, 30)
                      Raton(Editor.picImg4, "OnMouseUp", 20, 30)

@@ -26,59 +26,60 @@ Partial Public Class Form1
             ' file.
             If TabControl2.SelectedIndex = 0 Then
                ' Emptying the box first means it stays empty if FromFile throws on a file that is
-               ' not a valid image. The loaded file remains locked while its image is in use.
+               ' not a valid image. The picture is copied into a new Bitmap, as the question
+               ' loading does: libgdiplus draws a JPEG read straight from a file blank in this box.
                picImg1.Image = Nothing
-               picImg1.Image = Image.FromFile(sFile)
+               picImg1.Image = New Bitmap(Image.FromFile(sFile))
                lbl_Img1.Text = sFile
                ruta_imagenI_nueva = sFile
             ElseIf TabControl2.SelectedIndex = 1 Then
                picImg2.Image = Nothing
-               picImg2.Image = Image.FromFile(sFile)
+               picImg2.Image = New Bitmap(Image.FromFile(sFile))
                lbl_Img2.Text = sFile
                ruta_imagenI_nueva = sFile
             ElseIf TabControl2.SelectedIndex = 2 Then
                picImg3.Image = Nothing
-               picImg3.Image = Image.FromFile(sFile)
+               picImg3.Image = New Bitmap(Image.FromFile(sFile))
                lbl_Img3.Text = sFile
                ruta_imagenI_nueva = sFile
             ElseIf TabControl2.SelectedIndex = 3 Then
                picImg4.Image = Nothing
-               picImg4.Image = Image.FromFile(sFile)
+               picImg4.Image = New Bitmap(Image.FromFile(sFile))
                lbl_Img4.Text = sFile
                ruta_imagenI_nueva = sFile
             ElseIf TabControl2.SelectedIndex = 4 Then
                picImg5.Image = Nothing
-               picImg5.Image = Image.FromFile(sFile)
+               picImg5.Image = New Bitmap(Image.FromFile(sFile))
                lbl_Img5.Text = sFile
                ruta_imagenI_nueva = sFile
             ElseIf TabControl2.SelectedIndex = 5 Then
                picImg6.Image = Nothing
-               picImg6.Image = Image.FromFile(sFile)
+               picImg6.Image = New Bitmap(Image.FromFile(sFile))
                lbl_Img6.Text = sFile
                ruta_imagenI_nueva = sFile
             ElseIf TabControl2.SelectedIndex = 6 Then
                picImg7.Image = Nothing
-               picImg7.Image = Image.FromFile(sFile)
+               picImg7.Image = New Bitmap(Image.FromFile(sFile))
                lbl_Img7.Text = sFile
                ruta_imagenI_nueva = sFile
             ElseIf TabControl2.SelectedIndex = 7 Then
                picImg8.Image = Nothing
-               picImg8.Image = Image.FromFile(sFile)
+               picImg8.Image = New Bitmap(Image.FromFile(sFile))
                lbl_Img8.Text = sFile
                ruta_imagenI_nueva = sFile
             ElseIf TabControl2.SelectedIndex = 8 Then
                picImg9.Image = Nothing
-               picImg9.Image = Image.FromFile(sFile)
+               picImg9.Image = New Bitmap(Image.FromFile(sFile))
                lbl_Img9.Text = sFile
                ruta_imagenI_nueva = sFile
             ElseIf TabControl2.SelectedIndex = 9 Then
                picImg10.Image = Nothing
-               picImg10.Image = Image.FromFile(sFile)
+               picImg10.Image = New Bitmap(Image.FromFile(sFile))
                lbl_Img10.Text = sFile
                ruta_imagenI_nueva = sFile
             ElseIf TabControl2.SelectedIndex = 10 Then
                picImg11.Image = Nothing
-               picImg11.Image = Image.FromFile(sFile)
+               picImg11.Image = New Bitmap(Image.FromFile(sFile))
                lbl_Img11.Text = sFile
                ruta_imagenI_nueva = sFile
             End If

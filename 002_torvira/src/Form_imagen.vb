@@ -452,7 +452,9 @@ Public Class Form_imagen
         OpenFD.Filter = "Imágenes soportadas | *.jpg;*.jpeg;*.png"
         OpenFD.ShowDialog()
         If OpenFD.FileNames.Length > 0 Then
-            picClipB.Image = Image.FromFile(OpenFD.FileName)
+            ' Copied into a new Bitmap: libgdiplus draws a JPEG read straight from a file blank
+            ' at its own size.
+            picClipB.Image = New Bitmap(Image.FromFile(OpenFD.FileName))
             If picClipB.Image Is Nothing Then
             Else
                 ' Copied to the clipboard so undo returns to the opened file.
@@ -492,16 +494,19 @@ Public Class Form_imagen
     Private Sub VoltearHorizontalmenteToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VoltearHorizontalmenteToolStripMenuItem.Click
         If Not picClipB.Image Is Nothing Then
             ' RotateFlip changes the bitmap in place, so the picture box must be refreshed to show
-            ' it.
-            picClipB.Image.RotateFlip(RotateFlipType.RotateNoneFlipX)
+            ' it. A flip with no turn leaves a drawn bitmap unchanged under libgdiplus, so the
+            ' mirror is made of turns that work.
+            picClipB.Image.RotateFlip(RotateFlipType.Rotate90FlipX)
+            picClipB.Image.RotateFlip(RotateFlipType.Rotate90FlipNone)
             picClipB.Refresh()
         End If
     End Sub
 
     Private Sub VoltearVerticalmenteToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VoltearVerticalmenteToolStripMenuItem.Click
         If Not (picClipB.Image Is Nothing) Then
-            ' A 180° rotation plus a horizontal mirror equals a vertical mirror.
-            picClipB.Image.RotateFlip(RotateFlipType.Rotate180FlipX)
+            ' A vertical mirror, made of turns (a flip with no turn does nothing under libgdiplus).
+            picClipB.Image.RotateFlip(RotateFlipType.Rotate270FlipX)
+            picClipB.Image.RotateFlip(RotateFlipType.Rotate90FlipNone)
             picClipB.Refresh()
         End If
     End Sub
@@ -628,8 +633,9 @@ Public Class Form_imagen
         Try
 
             If ToolStripcbo_capturas.SelectedIndex <> 1000 Then
-                ' Image.FromFile keeps the file open until the image is disposed.
-                picClipB.Image = Image.FromFile(ToolStripcbo_capturas.SelectedItem.ToString())
+                ' Image.FromFile keeps the file open until the image is disposed. Captures are
+                ' JPEGs, which libgdiplus draws blank unless copied into a new Bitmap.
+                picClipB.Image = New Bitmap(Image.FromFile(ToolStripcbo_capturas.SelectedItem.ToString()))
                 My.Computer.Clipboard.Clear()
                 ' The picked capture becomes the clipboard content, which makes it the baseline
                 ' for undo.
