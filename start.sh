@@ -2,7 +2,8 @@
 # Starts one program under mono: ./start.sh torvira (module editor) or ./start.sh solmenia (module
 # manager). Starts the content-server stand-in stubs/kappaweb on 127.0.0.1:$KAPPAWEB_PORT (8765
 # unless set), sends the program's web requests through it, and stops it when the program exits.
-# Uses the current DISPLAY, or an Xvfb of its own when there is none.
+# Uses the current DISPLAY, or an Xvfb of its own when there is none. Installs Debian's xclip, which
+# the editor's clipboard stand-in (stubs/MyClipboard.vb) runs, when it is missing.
 set -eu
 cd "$(dirname "$0")"
 case "${1:-}" in
@@ -10,6 +11,7 @@ case "${1:-}" in
   solmenia) exe=001_solmenia/src/bin/Debug/solmenia.exe ;;
   *) echo "usage: ./start.sh torvira|solmenia" >&2; exit 2 ;;
 esac
+dpkg -s xclip >/dev/null 2>&1 || (apt-get update -qq && DEBIAN_FRONTEND=noninteractive apt-get install -y -qq xclip >/dev/null)
 [ -f "$exe" ] && [ -f stubs/kappaweb/bin/Debug/kappaweb.exe ] || dotnet build tests/tests.vbproj -nologo -v q
 port=${KAPPAWEB_PORT:-8765}
 mono stubs/kappaweb/bin/Debug/kappaweb.exe "$port" & server=$!

@@ -1,10 +1,11 @@
 #!/usr/bin/env bash
 # Builds both programs, the stand-in server and the tests, then runs the tests under mono in Xvfb.
-# Installs what is missing first (Debian's mono-complete, xvfb, libgdiplus; NuGet restores the rest).
+# Installs what is missing first (Debian's mono-complete, xvfb, libgdiplus, fonts-liberation, xclip;
+# NuGet restores the rest).
 set -eu
 cd "$(dirname "$0")"
 missing=""
-for p in mono-complete xvfb libgdiplus fonts-liberation; do dpkg -s "$p" >/dev/null 2>&1 || missing="$missing $p"; done
+for p in mono-complete xvfb libgdiplus fonts-liberation xclip; do dpkg -s "$p" >/dev/null 2>&1 || missing="$missing $p"; done
 if [ -n "$missing" ]; then
   apt-get update -qq && DEBIAN_FRONTEND=noninteractive apt-get install -y -qq $missing >/dev/null
 fi

@@ -53,6 +53,11 @@ Public Module Ui
         c.GetType().GetMethod(evento, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)})
     End Sub
 
+    ''' <summary>Puts a PNG file on the X clipboard from another program (xclip), as a screenshot tool does.</summary>
+    Public Sub AlPortapapeles(ByVal png As String)
+        Process.Start(New ProcessStartInfo("xclip", "-selection clipboard -t image/png -i """ & png & """") With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True}).WaitForExit()
+    End Sub
+
     ''' <summary>The colour shown on screen at a point of a control, once it has painted.</summary>
     Public Function EnPantalla(ByVal c As Control, ByVal x As Integer, ByVal y As Integer) As Color
         c.Refresh()

@@ -19,14 +19,11 @@ Public Class EditorHerramientasTests
         Return b
     End Function
 
-    ''' <summary>
-    ''' Opens the image tools from the I tab with a picture opened from a file. (Mono 6.8 cannot read
-    ''' an image back from the clipboard, so paste, undo and screen captures are not run here.)
-    ''' </summary>
+    ''' <summary>Opens the image tools from the I tab with a picture opened from a file.</summary>
     Private Shared Sub AbrirConImagen()
         AbrirModulo(Editor, CopiaDelModulo())
         Cargar(Editor.opt_i)
-        Clipboard.Clear()
+        torvira.My.MyProject.Computer.Clipboard.Clear()
         Editor.btn_editarimagen.PerformClick()
         Procesar()
         Dim archivo As String = Temporal("ab", ".png")
@@ -127,7 +124,7 @@ Public Class EditorHerramientasTests
     End Sub
 
     <Fact>
-    Public Sub RecuadroSeQuemaEnLaImagen()
+    Public Sub RecuadroSeQuemaYDeshacerVuelveAlArchivo()
         Ejecutar(Sub()
                      AbrirConImagen()
                      Herramientas.btnRecuadro.PerformClick()
@@ -136,7 +133,56 @@ Public Class EditorHerramientasTests
                      Raton(Herramientas.picClipB, "OnMouseUp", 500, 200)
                      Assert.Equal(Herramientas.ColorDialog1.Color.ToArgb(), CType(Herramientas.picClipB.Image, Bitmap).GetPixel(400, 150).ToArgb())
                      Assert.Equal(Color.White.ToArgb(), CType(Herramientas.picClipB.Image, Bitmap).GetPixel(450, 150).ToArgb())
-                     Assert.True(Herramientas.btnDeshacer.Enabled)
+                     Herramientas.btnDeshacer.PerformClick()
+                     Assert.Equal(Color.White.ToArgb(), CType(Herramientas.picClipB.Image, Bitmap).GetPixel(400, 150).ToArgb())
+                     Assert.Equal(Color.Red.ToArgb(), CType(Herramientas.picClipB.Image, Bitmap).GetPixel(10, 10).ToArgb())
+                 End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AbrirConUnaImagenEnElPortapapelesYPegar()
+        Ejecutar(Sub()
+                     AbrirModulo(Editor, CopiaDelModulo())
+                     Cargar(Editor.opt_i)
+                     Herramientas.Dispose()
+                     Dim otra As String = Temporal("pp", ".png")
+                     Dibujo(300, 200).Save(otra, Imaging.ImageFormat.Png)
+                     AlPortapapeles(otra)
+                     Editor.btn_editarimagen.PerformClick()
+                     Assert.Equal("Imagen recuperada del portapapeles", Herramientas.labelInfo.Text)
+                     Assert.Equal(New Size(300, 200), Herramientas.picClipB.Image.Size)
+                     torvira.My.MyProject.Computer.Clipboard.Clear()
+                     Herramientas.btnpegar.PerformClick()
+                     Assert.Equal("No hay imagen en el portapapeles", Herramientas.labelInfo.Text)
+                     Dibujo(200, 100).Save(otra, Imaging.ImageFormat.Png)
+                     AlPortapapeles(otra)
+                     Herramientas.btnpegar.PerformClick()
+                     Assert.Equal("Imagen recuperada del portapapeles", Herramientas.labelInfo.Text)
+                     Assert.Equal(New Size(200, 100), Herramientas.picClipB.Size)
+                 End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CapturasTomanLasImagenesDelPortapapelesYSeEligen()
+        Ejecutar(Sub()
+                     AbrirConImagen()
+                     Herramientas.btn_caprturas.PerformClick()
+                     Dim otra As String = Temporal("cp", ".png")
+                     Dibujo(300, 200).Save(otra, Imaging.ImageFormat.Png)
+                     AlPortapapeles(otra)
+                     For i As Integer = 1 To 30
+                         Procesar()
+                         If Herramientas.ToolStripcbo_capturas.Items.Count > 0 Then Exit For
+                     Next
+                     ' Back in the image tools, the capture ends.
+                     Herramientas.GetType().GetMethod("OnGotFocus", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Herramientas, {EventArgs.Empty})
+                     Editor.WindowState = FormWindowState.Normal
+                     Herramientas.WindowState = FormWindowState.Normal
+                     Assert.Single(Herramientas.ToolStripcbo_capturas.Items)
+                     Herramientas.ToolStripcbo_capturas.SelectedIndex = 0
+                     Assert.Equal(New Size(300, 200), Herramientas.picClipB.Image.Size)
+                     Herramientas.btnDeshacer.PerformClick()
+                     Assert.Equal(New Size(300, 200), Herramientas.picClipB.Image.Size)
                  End Sub)
     End Sub
 

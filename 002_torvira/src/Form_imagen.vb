@@ -72,12 +72,11 @@ Public Class Form_imagen
 
     End Sub
     ''' <summary>
-    ''' GetData returns Nothing when the clipboard holds no bitmap, so callers test ContainsImage
+    ''' GetImage returns Nothing when the clipboard holds no bitmap, so callers test ContainsImage
     ''' first.
     ''' </summary>
     Public Function GetWindowCapture() As Image
-        Dim iDataObj As IDataObject = Clipboard.GetDataObject()
-        Return iDataObj.GetData(DataFormats.Bitmap)
+        Return My.Computer.Clipboard.GetImage
     End Function
 
     Private Sub Form_imagen_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
