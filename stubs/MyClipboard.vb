@@ -51,8 +51,9 @@ Namespace My
         End Function
 
         Public Function GetImage() As Image
-            If Not ContainsImage() Then Return Nothing
-            Return New Bitmap(New IO.MemoryStream(Xclip("-t image/png -o")))
+            Dim png As Byte() = Xclip("-t image/png -o")
+            If png.Length = 0 Then Return Nothing
+            Return New Bitmap(New IO.MemoryStream(png))
         End Function
 
         Public Sub SetImage(ByVal image As Image)

@@ -53,6 +53,13 @@ Public Module Ui
         c.GetType().GetMethod(evento, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)})
     End Sub
 
+    ''' <summary>A left-button drag on a control from one point to another.</summary>
+    Public Sub Arrastrar(ByVal c As Control, ByVal x1 As Integer, ByVal y1 As Integer, ByVal x2 As Integer, ByVal y2 As Integer)
+        Raton(c, "OnMouseDown", x1, y1)
+        Raton(c, "OnMouseMove", x2, y2)
+        Raton(c, "OnMouseUp", x2, y2)
+    End Sub
+
     ''' <summary>Puts a PNG file on the X clipboard from another program (xclip), as a screenshot tool does.</summary>
     Public Sub AlPortapapeles(ByVal png As String)
         Process.Start(New ProcessStartInfo("xclip", "-selection clipboard -t image/png -i """ & png & """") With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True}).WaitForExit()

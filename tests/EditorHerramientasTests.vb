@@ -19,6 +19,11 @@ Public Class EditorHerramientasTests
         Return b
     End Function
 
+    ''' <summary>The colour of a pixel of the picture shown in the image tools.</summary>
+    Private Shared Function Pixel(ByVal x As Integer, ByVal y As Integer) As Integer
+        Return CType(Herramientas.picClipB.Image, Bitmap).GetPixel(x, y).ToArgb()
+    End Function
+
     ''' <summary>Opens the image tools from the I tab with a picture opened from a file.</summary>
     Private Shared Sub AbrirConImagen()
         AbrirModulo(Editor, CopiaDelModulo())
@@ -89,14 +94,13 @@ Public Class EditorHerramientasTests
     Public Sub VoltearYGirarLaImagen()
         Ejecutar(Sub()
                      AbrirConImagen()
-                     Dim imagen As Func(Of Bitmap) = Function() CType(Herramientas.picClipB.Image, Bitmap)
                      Herramientas.VoltearHorizontalmenteToolStripMenuItem.PerformClick()
-                     Assert.Equal({Color.White.ToArgb(), Color.Red.ToArgb()}, {imagen().GetPixel(10, 10).ToArgb(), imagen().GetPixel(590, 10).ToArgb()})
+                     Assert.Equal({Color.White.ToArgb(), Color.Red.ToArgb()}, {Pixel(10, 10), Pixel(590, 10)})
                      Herramientas.VoltearVerticalmenteToolStripMenuItem.PerformClick()
-                     Assert.Equal({Color.White.ToArgb(), Color.Red.ToArgb()}, {imagen().GetPixel(590, 10).ToArgb(), imagen().GetPixel(590, 390).ToArgb()})
+                     Assert.Equal({Color.White.ToArgb(), Color.Red.ToArgb()}, {Pixel(590, 10), Pixel(590, 390)})
                      Herramientas.ºALaDerechaToolStripMenuItem.PerformClick()
-                     Assert.Equal(New Size(400, 600), imagen().Size)
-                     Assert.Equal(Color.Red.ToArgb(), imagen().GetPixel(10, 590).ToArgb())
+                     Assert.Equal(New Size(400, 600), Herramientas.picClipB.Image.Size)
+                     Assert.Equal(Color.Red.ToArgb(), Pixel(10, 590))
                  End Sub)
     End Sub
 
@@ -105,9 +109,7 @@ Public Class EditorHerramientasTests
         Ejecutar(Sub()
                      AbrirConImagen()
                      Herramientas.btnSeleccion.PerformClick()
-                     Raton(Herramientas.picClipB, "OnMouseDown", 10, 10)
-                     Raton(Herramientas.picClipB, "OnMouseMove", 110, 60)
-                     Raton(Herramientas.picClipB, "OnMouseUp", 110, 60)
+                     Arrastrar(Herramientas.picClipB, 10, 10, 110, 60)
                      Assert.Equal(New Size(100, 50), Editor.pb_tipoI.Image.Size)
                      Assert.True(File.Exists(Editor.ruta_imagenI_nueva))
                      ' From a B step the cut goes to that step's picture, with its file in the label.
@@ -128,14 +130,12 @@ Public Class EditorHerramientasTests
         Ejecutar(Sub()
                      AbrirConImagen()
                      Herramientas.btnRecuadro.PerformClick()
-                     Raton(Herramientas.picClipB, "OnMouseDown", 400, 100)
-                     Raton(Herramientas.picClipB, "OnMouseMove", 500, 200)
-                     Raton(Herramientas.picClipB, "OnMouseUp", 500, 200)
-                     Assert.Equal(Herramientas.ColorDialog1.Color.ToArgb(), CType(Herramientas.picClipB.Image, Bitmap).GetPixel(400, 150).ToArgb())
-                     Assert.Equal(Color.White.ToArgb(), CType(Herramientas.picClipB.Image, Bitmap).GetPixel(450, 150).ToArgb())
+                     Arrastrar(Herramientas.picClipB, 400, 100, 500, 200)
+                     Assert.Equal(Herramientas.ColorDialog1.Color.ToArgb(), Pixel(400, 150))
+                     Assert.Equal(Color.White.ToArgb(), Pixel(450, 150))
                      Herramientas.btnDeshacer.PerformClick()
-                     Assert.Equal(Color.White.ToArgb(), CType(Herramientas.picClipB.Image, Bitmap).GetPixel(400, 150).ToArgb())
-                     Assert.Equal(Color.Red.ToArgb(), CType(Herramientas.picClipB.Image, Bitmap).GetPixel(10, 10).ToArgb())
+                     Assert.Equal(Color.White.ToArgb(), Pixel(400, 150))
+                     Assert.Equal(Color.Red.ToArgb(), Pixel(10, 10))
                  End Sub)
     End Sub
 

@@ -111,15 +111,13 @@ Public Class EditorImagenTests
                      Procesar()
                      ' A JPEG larger than the step's box, which shows it from the corner.
                      Dim nueva As String = Temporal("img", ".jpg")
-                     Image.FromFile(Imagen("Green")).GetThumbnailImage(600, 400, Nothing, IntPtr.Zero).Save(nueva, Imaging.ImageFormat.Jpeg)
+                     Call New Bitmap(Image.FromFile(Imagen("Green")), 600, 400).Save(nueva, Imaging.ImageFormat.Jpeg)
                      Dialogos.Responder(nueva)
                      Editor.btn_Sel_Img1.PerformClick()
                      Assert.Equal(nueva, Editor.lbl_Img4.Text)
                      Dim visto As Color = EnPantalla(Editor.picImg4, 220, 125)
                      Assert.True(visto.R < 60 And visto.G > 100, visto.ToString())
-                     Raton(Editor.picImg4, "OnMouseDown", 120, 90)
-                     Raton(Editor.picImg4, "OnMouseMove", 20, 30)
-                     Raton(Editor.picImg4, "OnMouseUp", 20, 30)
+                     Arrastrar(Editor.picImg4, 120, 90, 20, 30)
                      Assert.Equal({"20", "30", "120", "90"}, {Editor.lbl_cxpImg4.Text, Editor.lbl_cypImg4.Text, Editor.lbl_cxgImg4.Text, Editor.lbl_cygImg4.Text})
                      Editor.txt_preguntaB.Text = "Guarda el archivo"
                      Dialogos.Responder()
