@@ -156,6 +156,7 @@ Public Class Kappaweb
     Implements IDisposable
     Public ReadOnly Puerto As Integer
     Private ReadOnly proceso As Process
+    Private ReadOnly relevo As Sockets.TcpListener
 
     Public Sub New()
         Dim l As New Sockets.TcpListener(IPAddress.Loopback, 0)
@@ -167,7 +168,42 @@ Public Class Kappaweb
         WebRequest.DefaultWebProxy = New WebProxy("127.0.0.1", Puerto)
     End Sub
 
+    ''' <summary>
+    ''' The same, reached through a relay that holds each request back demora milliseconds, as a server
+    ''' across an ordinary network answers.
+    ''' </summary>
+    Public Sub New(ByVal demora As Integer)
+        Me.New()
+        relevo = New Sockets.TcpListener(IPAddress.Loopback, 0)
+        relevo.Start()
+        Dim hiloRelevo As New Thread(Sub()
+                                        Do
+                                            Try
+                                                Using cliente As Sockets.TcpClient = relevo.AcceptTcpClient(), servidor As New Sockets.TcpClient("127.0.0.1", Puerto)
+                                                    Dim lector As New StreamReader(cliente.GetStream(), Text.Encoding.ASCII)
+                                                    Dim peticion As String = ""
+                                                    Dim linea As String
+                                                    Do
+                                                        linea = lector.ReadLine()
+                                                        peticion &= linea & vbCrLf
+                                                    Loop Until String.IsNullOrEmpty(linea)
+                                                    Thread.Sleep(demora)
+                                                    Dim bytes As Byte() = Text.Encoding.ASCII.GetBytes(peticion)
+                                                    servidor.GetStream().Write(bytes, 0, bytes.Length)
+                                                    servidor.GetStream().CopyTo(cliente.GetStream())
+                                                End Using
+                                            Catch ex As IOException
+                                            Catch ex As Exception
+                                                Exit Do
+                                            End Try
+                                        Loop
+                                    End Sub) With {.IsBackground = True}
+        hiloRelevo.Start()
+        WebRequest.DefaultWebProxy = New WebProxy("127.0.0.1", CType(relevo.LocalEndpoint, IPEndPoint).Port)
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
+        If relevo IsNot Nothing Then relevo.Stop()
         proceso.Kill()
         proceso.WaitForExit()
     End Sub

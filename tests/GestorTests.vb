@@ -127,6 +127,28 @@ Public Class GestorTests
     End Sub
 
     <Fact>
+    Public Sub SinProxyXmlSeDescargaPorLaViaDelSistema()
+        Ejecutar(Sub()
+                     If File.Exists(ProxyXml) Then File.Delete(ProxyXml)
+                     ' A server that takes a moment to answer, as over an ordinary network.
+                     Using New Kappaweb(300)
+                         AbrirGestor()
+                         Gestor.tc1.SelectedIndex = 1
+                         Procesar()
+                         Dialogos.Responder()
+                         Gestor.Button2.PerformClick()
+                         Assert.Equal({"ofimatica.zip", "internet.zip"}, Gestor.ListView2.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+                         Gestor.ListView2.Items(1).Checked = True
+                         Gestor.btn_descargarseleccionados.Enabled = True
+                         Gestor.btn_descargarseleccionados.PerformClick()
+                     End Using
+                     Assert.Empty(Dialogos.Mensajes)
+                     Assert.Equal(Hash(Path.Combine(Servidor, "internet.zip")), Hash(Path.Combine(Modulos, "internet.zip")))
+                     Gestor.Close()
+                 End Sub)
+    End Sub
+
+    <Fact>
     Public Sub UnNombreQueSaleDeModulosNoSeDescarga()
         Ejecutar(Sub()
                      Using New Kappaweb()
@@ -149,6 +171,9 @@ Public Class GestorTests
     Public Sub MenuDeLaListaCopiaBorraYExporta()
         Ejecutar(Sub()
                      AbrirGestor()
+                     ' An empty list copies nothing.
+                     Gestor.ListView1.Items.Clear()
+                     Gestor.ToolStripMenuItem1.PerformClick()
                      File.Copy(Path.Combine(Servidor, "internet.zip"), Path.Combine(Modulos, "internet.zip"))
                      Gestor.llenarlistview1()
                      Gestor.ToolStripMenuItem1.PerformClick()
@@ -190,9 +215,11 @@ Public Class GestorTests
                      Opciones.chk_proxy.Checked = False
                      Assert.False(Opciones.txt_proxy.Enabled)
                      Opciones.chk_proxy.Checked = True
+                     Opciones.txt_pass.Text = "secreta"
                      Opciones.chk_def.Checked = True
                      Assert.False(Opciones.txt_user.Enabled)
                      Opciones.chk_def.Checked = False
+                     Assert.Equal("secreta", Opciones.txt_pass.Text)
                      For Each t As TextBox In {Opciones.txt_user, Opciones.txt_pass, Opciones.txt_domain, Opciones.txt_proxy, Opciones.txt_port}
                          t.Text = ""
                      Next
@@ -211,7 +238,36 @@ Public Class GestorTests
                          Opciones.Button1.PerformClick()
                          Opciones.txt_port.Text = CStr(web.Puerto + 1)
                          Opciones.Button1.PerformClick()
-                         Assert.Equal({"Conexión correcta", "No se detecta conexión a internet"}, Dialogos.Mensajes)
+                         ' Without the proxy box ticked the test goes the system's way.
+                         Opciones.chk_proxy.Checked = False
+                         Opciones.Button1.PerformClick()
+                         Assert.Equal({"Conexión correcta", "No se detecta conexión a internet", "Conexión correcta"}, Dialogos.Mensajes)
+                     End Using
+                     Opciones.Close()
+                 End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SinProxyXmlLasOpcionesTomanElProxyDelSistema()
+        Ejecutar(Sub()
+                     If File.Exists(ProxyXml) Then File.Delete(ProxyXml)
+                     Using web As New Kappaweb(), sistema As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Microsoft\Windows\CurrentVersion\Internet Settings")
+                         ' The system's proxy setting holds host and port together.
+                         sistema.SetValue("ProxyEnable", 1)
+                         sistema.SetValue("ProxyServer", "127.0.0.1:" & web.Puerto)
+                         Try
+                             Inicio.Show()
+                             Inicio.OpcionesToolStripMenuItem.PerformClick()
+                         Finally
+                             sistema.DeleteValue("ProxyEnable")
+                             sistema.DeleteValue("ProxyServer")
+                         End Try
+                         Assert.Equal("127.0.0.1", Opciones.txt_proxy.Text)
+                         Assert.Equal(CStr(web.Puerto), Opciones.txt_port.Text)
+                         Opciones.chk_proxy.Checked = True
+                         Dialogos.Responder()
+                         Opciones.Button1.PerformClick()
+                         Assert.Equal({"Conexión correcta"}, Dialogos.Mensajes)
                      End Using
                      Opciones.Close()
                  End Sub)

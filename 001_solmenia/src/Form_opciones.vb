@@ -9,20 +9,26 @@ Public Class Form_opciones
     Dim ProxyEnable As Object = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Microsoft\Windows\CurrentVersion\Internet Settings\", "ProxyEnable", Nothing)
     Dim ProxyServer As Object = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Microsoft\Windows\CurrentVersion\Internet Settings\", "ProxyServer", Nothing)
     Private FuncCls As New CommonFunctionsCls
+    Private claveEscrita As String = ""
 
     Public Function proxyg() As Boolean
         Try
-            proxy = New WebProxy(txt_proxy.Text + ":" + txt_port.Text)
-            If chk_def.Checked = True Then
-            proxy.UseDefaultCredentials = True
-            proxy.Credentials = CredentialCache.DefaultCredentials
+            ' Without "Navego a través de proxy" the test goes the system's way, as the downloads do.
+            If chk_proxy.Checked = False Then
+                client.Proxy = WebRequest.DefaultWebProxy
             Else
-                proxy.UseDefaultCredentials = False
-                proxy.Credentials = New NetworkCredential(txt_user.Text, txt_pass.Text, txt_domain.Text)
+                proxy = New WebProxy(txt_proxy.Text + ":" + txt_port.Text)
+                If chk_def.Checked = True Then
+                    proxy.UseDefaultCredentials = True
+                    proxy.Credentials = CredentialCache.DefaultCredentials
+                Else
+                    proxy.UseDefaultCredentials = False
+                    proxy.Credentials = New NetworkCredential(txt_user.Text, txt_pass.Text, txt_domain.Text)
+                End If
+                client.Proxy = proxy
             End If
-            client.Proxy = proxy
             'Hemen probatu hutsunea, interneterekin badagoen segurtasun bat emateko
-            client.DownloadFile("http://intranet.example/turnoa/bocatas/config.xml", System.IO.Path.GetTempPath + "\" & CInt(Math.Ceiling(Rnd() * 10000)) & ".tmp")
+            client.DownloadData("http://intranet.example/turnoa/bocatas/config.xml")
 
             Return True
         Catch ex As Exception
@@ -46,14 +52,14 @@ Public Class Form_opciones
         If File.Exists(str_path) Then
             'Proxy sartua badago, ireki eta bertatik hartu balio guztiak
             ' Create an XmlDocument object and open XML document.
-            Dim reader As StreamReader
             Dim xmlDoc As New System.Xml.XmlDocument
             xmlDoc.XmlResolver = Nothing
 
             Dim N As System.Xml.XmlNode ' node
             '     indizea ebatzi eta jartzeko 
-            reader = New StreamReader(str_path, System.Text.Encoding.GetEncoding("UTF-8"))
-            xmlDoc.Load(reader) ' reader-i qargatu 
+            Using reader As New StreamReader(str_path, System.Text.Encoding.GetEncoding("UTF-8"))
+                xmlDoc.Load(reader) ' reader-i qargatu 
+            End Using
             N = xmlDoc.DocumentElement.SelectSingleNode("/config/datos/programa")
 
             txt_proxy.Text = FuncCls.DecryptPassword(N.Attributes.GetNamedItem("proxy").Value)
@@ -62,7 +68,6 @@ Public Class Form_opciones
             txt_port.Text = FuncCls.DecryptPassword(N.Attributes.GetNamedItem("puerto").Value)
             txt_domain.Text = FuncCls.DecryptPassword(N.Attributes.GetNamedItem("dominio").Value)
 
-            reader.Close()
             chk_proxy.Checked = True
 
 
@@ -78,6 +83,11 @@ Public Class Form_opciones
             End If
 
             txt_port.Text = "80"
+            ' The system's value is "host:port": the port goes to its own box.
+            If InStr(txt_proxy.Text, ":") > 0 Then
+                txt_port.Text = Mid(txt_proxy.Text, InStrRev(txt_proxy.Text, ":") + 1)
+                txt_proxy.Text = Mid(txt_proxy.Text, 1, InStrRev(txt_proxy.Text, ":") - 1)
+            End If
 
         End If
     End Sub
@@ -134,11 +144,14 @@ Public Class Form_opciones
             txt_domain.Enabled = False
             txt_user.Text = Environment.UserName
             txt_user.Enabled = False
+            ' The typed password is kept while the box shows a placeholder, and comes back on untick.
+            claveEscrita = txt_pass.Text
             txt_pass.Text = "abcdef"
             txt_pass.Enabled = False
         Else
             txt_domain.Enabled = True
             txt_user.Enabled = True
+            txt_pass.Text = claveEscrita
             txt_pass.Enabled = True
 
         End If

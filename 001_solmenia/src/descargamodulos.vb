@@ -213,7 +213,8 @@ Public Class descargamodulos
         For n As Integer = 0 To ListView1.Items.Count - 1
             cadena = cadena & vbTab & ListView1.Items(n).Text.Trim & vbTab & ListView1.Items(n).SubItems(1).Text.Trim & vbCr
         Next
-        Clipboard.SetText(cadena)
+        ' An empty list leaves nothing to copy: SetText refuses an empty text.
+        If cadena <> "" Then Clipboard.SetText(cadena)
 
     End Sub
 
@@ -229,7 +230,7 @@ Public Class descargamodulos
 
             client.Proxy = proxy
 
-            client.DownloadFile("http://kappamodulos.example/turnoa/bocatas/config.xml", IO.Path.GetTempPath & "\" & CInt(Math.Ceiling(Rnd() * 10000)) & ".tmp")
+            client.DownloadData("http://kappamodulos.example/turnoa/bocatas/config.xml")
 
             Return True
 
@@ -248,9 +249,10 @@ Public Class descargamodulos
                 Dim documento As New XmlDocument
                 Dim xn As XmlNode
 
-                Dim reader As New StreamReader(xmlfile, System.Text.Encoding.GetEncoding("UTF-8"))
                 documento.XmlResolver = Nothing
-                documento.Load(reader)
+                Using reader As New StreamReader(xmlfile, System.Text.Encoding.GetEncoding("UTF-8"))
+                    documento.Load(reader)
+                End Using
 
                 xn = documento.DocumentElement.SelectSingleNode("/config/datos/programa")
                 proxy2 = FuncCls.DecryptPassword(xn.Attributes.GetNamedItem("proxy").Value)
@@ -259,18 +261,17 @@ Public Class descargamodulos
                 port = FuncCls.DecryptPassword(xn.Attributes.GetNamedItem("puerto").Value)
                 domain = FuncCls.DecryptPassword(xn.Attributes.GetNamedItem("dominio").Value)
 
-                reader.Close()
-
                 proxy = New WebProxy(proxy2 & ":" & port)
                 proxy.UseDefaultCredentials = False
                 proxy.Credentials = New NetworkCredential(user, pass, domain)
 
                 client.Proxy = proxy
-                client.DownloadFile("http://kappamodulos.example/turnoa/bocatas/config.xml", IO.Path.GetTempPath & "\" & CInt(Math.Ceiling(Rnd() * 10000)) & ".tmp")
+                client.DownloadData("http://kappamodulos.example/turnoa/bocatas/config.xml")
 
             End If
 
-            Return True
+            ' Without proxy.xml no proxy is set up, and the downloads go the system's way.
+            Return System.IO.File.Exists(xmlfile)
 
         Catch ex As Exception
             Return False
@@ -418,16 +419,17 @@ Public Class descargamodulos
                 client.Proxy = proxy
                 client.DownloadFile(xmlfecha, System.Windows.Forms.Application.StartupPath & "\modulos.xml")
             Else
-                My.Computer.Network.DownloadFile(xmlfecha, System.Windows.Forms.Application.StartupPath & "\modulos.xml", "", "", True, 100, True)
+                My.Computer.Network.DownloadFile(xmlfecha, System.Windows.Forms.Application.StartupPath & "\modulos.xml", "", "", True, 100000, True)
             End If
 
 
             Dim documento As New XmlDocument
             Dim contenido As XmlNodeList
             Dim pelicula As XmlNode
-            Dim reader As New StreamReader(System.Windows.Forms.Application.StartupPath & "\modulos.xml", System.Text.Encoding.GetEncoding("UTF-8"))
             documento.XmlResolver = Nothing
-            documento.Load(reader)
+            Using reader As New StreamReader(System.Windows.Forms.Application.StartupPath & "\modulos.xml", System.Text.Encoding.GetEncoding("UTF-8"))
+                documento.Load(reader)
+            End Using
 
 
             contenido = documento.SelectNodes("/config/modulos/modulo")
@@ -436,7 +438,6 @@ Public Class descargamodulos
             For Each pelicula In contenido
                 ListView2.Items.Add(New ListViewItem(New String() {pelicula.Attributes.GetNamedItem("nombre").Value, pelicula.Attributes.GetNamedItem("hash").Value, pelicula.Attributes.GetNamedItem("autor").Value, pelicula.Attributes.GetNamedItem("mod").Value}))
             Next
-            reader.Close()
 
             My.Computer.FileSystem.DeleteFile(System.Windows.Forms.Application.StartupPath & "\modulos.xml")
             btn_filtro.Enabled = True
@@ -503,7 +504,7 @@ Public Class descargamodulos
 
                     Else
 
-                        My.Computer.Network.DownloadFile(descarga & nombreModulo, destino, "", "", True, 160, True)
+                        My.Computer.Network.DownloadFile(descarga & nombreModulo, destino, "", "", True, 100000, True)
 
                     End If
                     ListView2.Items.RemoveAt(n)
