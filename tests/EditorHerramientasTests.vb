@@ -42,7 +42,8 @@ Public Class EditorHerramientasTests
         Ejecutar(Sub()
                      Dim pdf As String = Path.Combine(Application.StartupPath, "ayuda", "comoempezareditor.pdf")
                      If File.Exists(pdf) Then File.Delete(pdf)
-                     Using New Kappaweb()
+                     ' A server that takes a moment to answer, as over an ordinary network.
+                     Using New Kappaweb(300)
                          Editor.Show()
                          Dialogos.Responder()
                          Editor.CómoEmpezarToolStripMenuItem.PerformClick()
@@ -87,6 +88,8 @@ Public Class EditorHerramientasTests
                      Assert.Equal(Herramientas.panelPic.ClientSize, Herramientas.picClipB.Size)
                      Herramientas.btnNormal.PerformClick()
                      Assert.Equal(New Size(600, 400), Herramientas.picClipB.Size)
+                     Herramientas.ZoomImage(50)
+                     Assert.Equal(New Size(300, 200), Herramientas.picClipB.Image.Size)
                  End Sub)
     End Sub
 
@@ -119,7 +122,12 @@ Public Class EditorHerramientasTests
                      Procesar()
                      Herramientas.btnSeleccionAuto.PerformClick()
                      Raton(Herramientas.picClipB, "OnMouseMove", 5, 5)
+                     ' The click leaves the picture in the tools as it is.
+                     Dim mostrada As Image = Herramientas.picClipB.Image
+                     Raton(Herramientas.picClipB, "OnMouseDown", 5, 5)
+                     Raton(Herramientas.picClipB, "OnMouseUp", 5, 5)
                      Herramientas.GetType().GetMethod("picClipB_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Herramientas, {Herramientas.picClipB, EventArgs.Empty})
+                     Assert.Same(mostrada, Herramientas.picClipB.Image)
                      Assert.Equal(New Size(440, 250), Editor.picImg3.Image.Size)
                      Assert.True(File.Exists(Editor.lbl_Img3.Text))
                  End Sub)
@@ -144,7 +152,16 @@ Public Class EditorHerramientasTests
         Ejecutar(Sub()
                      AbrirModulo(Editor, CopiaDelModulo())
                      Cargar(Editor.opt_i)
+                     ' With no picture: fit, normal size, and closing ask nothing and do not fail.
                      Herramientas.Dispose()
+                     torvira.My.MyProject.Computer.Clipboard.Clear()
+                     Editor.btn_editarimagen.PerformClick()
+                     Assert.Equal("No hay imagen en el portapapeles", Herramientas.labelInfo.Text)
+                     Herramientas.btnEncajar.PerformClick()
+                     Herramientas.btnNormal.PerformClick()
+                     Dialogos.Responder(DialogResult.Yes, Temporal("sv", ".png"))
+                     Herramientas.Close()
+                     Assert.Empty(Dialogos.Mensajes)
                      Dim otra As String = Temporal("pp", ".png")
                      Dibujo(300, 200).Save(otra, Imaging.ImageFormat.Png)
                      AlPortapapeles(otra)
@@ -192,12 +209,15 @@ Public Class EditorHerramientasTests
                      AbrirConImagen()
                      Dim png As String = Temporal("gc", ".png")
                      Dim jpg As String = Path.ChangeExtension(png, ".jpg")
-                     For Each archivo As String In {png, jpg}
+                     Dim otra As String = Path.ChangeExtension(png, ".bmp")
+                     For Each archivo As String In {png, jpg, otra}
                          Dialogos.Responder(archivo)
                          Herramientas.btnGuardar.PerformClick()
                      Next
                      Assert.Equal(Imaging.ImageFormat.Png, Image.FromFile(png).RawFormat)
                      Assert.Equal(Imaging.ImageFormat.Jpeg, Image.FromFile(jpg).RawFormat)
+                     ' Any other extension is written as PNG.
+                     Assert.Equal(Imaging.ImageFormat.Png, Image.FromFile(otra).RawFormat)
                      Herramientas.Guardado = False
                      Dialogos.Responder(DialogResult.No)
                      Herramientas.Close()
@@ -253,6 +273,15 @@ Public Class EditorHerramientasTests
                      Dialogos.Responder(zip)
                      compartir.Button1.PerformClick()
                      Assert.True(compartir.btnUpload.Enabled)
+                     ' A second click while the upload runs starts nothing more; it ends in the form's error.
+                     Dialogos.Responder()
+                     compartir.btnUpload.PerformClick()
+                     compartir.btnUpload.PerformClick()
+                     For i As Integer = 1 To 50
+                         Procesar()
+                         If Not compartir.bWorker.IsBusy Then Exit For
+                     Next
+                     Assert.StartsWith("Error: ", Dialogos.Mensajes.Single())
                      Dim grande As String = Path.ChangeExtension(zip, ".grande.zip")
                      File.WriteAllBytes(grande, New Byte(2097152) {})
                      Dialogos.Responder(grande)

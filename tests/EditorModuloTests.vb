@@ -37,6 +37,15 @@ Public Class EditorModuloTests
                      Assert.Equal("Módulo ofimatica", Editor.txt_nombre_mod.Text)
                      Assert.Equal("Ane", Editor.txt_autor_mod.Text)
                      Assert.True(Editor.Button2.Enabled)
+                     ' A module without a settings file opens too, with empty name and author.
+                     Dim sinConfiguracion As String = Temporal("sc", ".zip")
+                     Using z As New Ionic.Zip.ZipFile()
+                         z.AddEntry("project/prueba_tema1.xml", "<course />")
+                         z.Save(sinConfiguracion)
+                     End Using
+                     AbrirModulo(Editor, sinConfiguracion)
+                     Assert.EndsWith("prueba_tema1.xml", Editor.txt_ruta.Text)
+                     Assert.Equal({"", "", ""}, {Editor.txt_nombre_mod.Text, Editor.txt_autor_mod.Text, Editor.lbl_config_mod.Text})
                  End Sub)
     End Sub
 
@@ -125,7 +134,13 @@ Public Class EditorModuloTests
     Public Sub GuardarPreguntaCEscribeTextoRespuestasYCorrectas()
         Ejecutar(Sub()
                      AbrirModulo(Editor, CopiaDelModulo())
+                     ' Question 1 (without resp4) second in the file: ids and positions differ.
+                     Dim d As XmlDocument = Xml()
+                     Dim primera As XmlNode = d.SelectSingleNode("//question[@id='1']")
+                     primera.ParentNode.InsertAfter(primera, d.SelectSingleNode("//question[@id='2']"))
+                     d.Save(Editor.archivoXML)
                      Cargar(Editor.opt_c)
+                     Editor.cbo_id.SelectedItem = "1"
                      Editor.txt_pregunta.Text = "¿Qué atajo copia?"
                      Editor.txt_resp1.Text = "Control+C"
                      Editor.txt_resp4.Text = "Ctrl+Z"
@@ -139,6 +154,27 @@ Public Class EditorModuloTests
                      Assert.Equal("Control+C", q.FirstChild.Attributes("resp1").Value)
                      Assert.Equal("Ctrl+Z", q.FirstChild.Attributes("resp4").Value)
                      Assert.Equal("1-2-4", q.FirstChild.Attributes("correctas").Value)
+                     Assert.Equal("Paint", Pregunta("2").FirstChild.Attributes("resp4").Value)
+                     ' All four answers, then none.
+                     For Each marcadas As Boolean In {True, False}
+                         For Each c As CheckBox In {Editor.chk1, Editor.chk2, Editor.chk3, Editor.chk4}
+                             c.Checked = marcadas
+                         Next
+                         Editor.btn_guardarcambios.PerformClick()
+                         Assert.Equal(If(marcadas, "1-2-3-4", ""), Pregunta("1").FirstChild.Attributes("correctas").Value)
+                     Next
+                     ' A question without correctas can be neither shown nor saved; the others still save.
+                     d = Xml()
+                     d.SelectSingleNode("//question[@id='2']/camino").Attributes.RemoveNamedItem("correctas")
+                     d.Save(Editor.archivoXML)
+                     Dialogos.Responder()
+                     For Each guardar As Boolean In {False, True}
+                         Editor.cbo_id.SelectedItem = "2"
+                         If guardar Then Editor.btn_guardarcambios.PerformClick()
+                         Editor.cbo_id.SelectedItem = "1"
+                         Editor.btn_guardarcambios.PerformClick()
+                     Next
+                     Assert.Equal({False, True, False, False, True}, Dialogos.Mensajes.Select(Function(m) m = "Guardado correctamente"))
                  End Sub)
     End Sub
 
@@ -154,6 +190,14 @@ Public Class EditorModuloTests
                      Assert.Equal("C", q.Attributes("type").Value)
                      Assert.Equal("7", Editor.cbo_id.SelectedItem)
                      Assert.Equal("pregunta", Editor.txt_pregunta.Text)
+                     ' A question without a type stops the load; a new question is still saved.
+                     Dim d As XmlDocument = Xml()
+                     d.SelectSingleNode("//question[@id='6']").Attributes.RemoveNamedItem("type")
+                     d.Save(Editor.archivoXML)
+                     Cargar(Editor.opt_c)
+                     Assert.StartsWith("Error al cargar", Dialogos.Mensajes.Single())
+                     Editor.btn_nuevo.PerformClick()
+                     Assert.NotNull(Pregunta("8"))
                  End Sub)
     End Sub
 
@@ -206,6 +250,11 @@ Public Class EditorModuloTests
         Ejecutar(Sub()
                      AbrirModulo(Editor, CopiaDelModulo())
                      Dialogos.Responder(DialogResult.Cancel)
+                     Editor.ToolStripButton2_salir.PerformClick()
+                     Assert.Equal({"¿Guardar el módulo antes de salir?"}, Dialogos.Mensajes)
+                     Assert.True(Editor.Visible)
+                     ' Yes, then the save dialog cancelled: the module is not saved, so it stays open.
+                     Dialogos.Responder(DialogResult.Yes, Nothing)
                      Editor.ToolStripButton2_salir.PerformClick()
                      Assert.Equal({"¿Guardar el módulo antes de salir?"}, Dialogos.Mensajes)
                      Assert.True(Editor.Visible)

@@ -24,6 +24,7 @@ Partial Public Class Form1
             )
             'fill rectangle with brush
             e.Graphics.FillRectangle(m_Brush, SelectionBoxObj.RectangleF)
+            m_Brush.Dispose()
             'draw rectangle with custom rectangle for variable thickness
             Dim m_Border As Pen = New Pen(SelectionBoxObj.BorderLineColor, SelectionBoxObj.BorderLineWidth)
             ' Solid unless BorderLineType has been changed.
@@ -36,6 +37,7 @@ Partial Public Class Form1
               SelectionBoxObj.RectangleF.Width, _
               SelectionBoxObj.RectangleF.Height _
             )
+            m_Border.Dispose()
             ' The top-left corner is written first, because the next two lines read these labels
             ' back.
             lbl_cxpImg2.Text = SelectionBoxObj.RectangleF.X
@@ -66,6 +68,7 @@ Partial Public Class Form1
             )
             'fill rectangle with brush
             e.Graphics.FillRectangle(m_Brush, SelectionBoxObj.RectangleF)
+            m_Brush.Dispose()
             'draw rectangle with custom rectangle for variable thickness
             Dim m_Border As Pen = New Pen(SelectionBoxObj.BorderLineColor, SelectionBoxObj.BorderLineWidth)
             m_Border.DashStyle = SelectionBoxObj.BorderLineType
@@ -76,6 +79,7 @@ Partial Public Class Form1
               SelectionBoxObj.RectangleF.Width, _
               SelectionBoxObj.RectangleF.Height _
             )
+            m_Border.Dispose()
             lbl_cxpImg3.Text = SelectionBoxObj.RectangleF.X
             lbl_cypImg3.Text = SelectionBoxObj.RectangleF.Y
             lbl_cxgImg3.Text = SelectionBoxObj.RectangleF.Width + lbl_cxpImg3.Text
@@ -96,6 +100,7 @@ Partial Public Class Form1
             )
             'fill rectangle with brush
             e.Graphics.FillRectangle(m_Brush, SelectionBoxObj.RectangleF)
+            m_Brush.Dispose()
             'draw rectangle with custom rectangle for variable thickness
             Dim m_Border As Pen = New Pen(SelectionBoxObj.BorderLineColor, SelectionBoxObj.BorderLineWidth)
             m_Border.DashStyle = SelectionBoxObj.BorderLineType
@@ -106,6 +111,7 @@ Partial Public Class Form1
               SelectionBoxObj.RectangleF.Width, _
               SelectionBoxObj.RectangleF.Height _
             )
+            m_Border.Dispose()
             lbl_cxpImg4.Text = SelectionBoxObj.RectangleF.X
             lbl_cypImg4.Text = SelectionBoxObj.RectangleF.Y
             lbl_cxgImg4.Text = SelectionBoxObj.RectangleF.Width + lbl_cxpImg4.Text
@@ -125,6 +131,7 @@ Partial Public Class Form1
             )
             'fill rectangle with brush
             e.Graphics.FillRectangle(m_Brush, SelectionBoxObj.RectangleF)
+            m_Brush.Dispose()
             'draw rectangle with custom rectangle for variable thickness
             Dim m_Border As Pen = New Pen(SelectionBoxObj.BorderLineColor, SelectionBoxObj.BorderLineWidth)
             m_Border.DashStyle = SelectionBoxObj.BorderLineType
@@ -135,6 +142,7 @@ Partial Public Class Form1
               SelectionBoxObj.RectangleF.Width, _
               SelectionBoxObj.RectangleF.Height _
             )
+            m_Border.Dispose()
             lbl_cxpImg5.Text = SelectionBoxObj.RectangleF.X
             lbl_cypImg5.Text = SelectionBoxObj.RectangleF.Y
             lbl_cxgImg5.Text = SelectionBoxObj.RectangleF.Width + lbl_cxpImg5.Text
@@ -153,6 +161,7 @@ Partial Public Class Form1
             )
             'fill rectangle with brush
             e.Graphics.FillRectangle(m_Brush, SelectionBoxObj.RectangleF)
+            m_Brush.Dispose()
             'draw rectangle with custom rectangle for variable thickness
             Dim m_Border As Pen = New Pen(SelectionBoxObj.BorderLineColor, SelectionBoxObj.BorderLineWidth)
             m_Border.DashStyle = SelectionBoxObj.BorderLineType
@@ -163,6 +172,7 @@ Partial Public Class Form1
               SelectionBoxObj.RectangleF.Width, _
               SelectionBoxObj.RectangleF.Height _
             )
+            m_Border.Dispose()
             lbl_cxpImg6.Text = SelectionBoxObj.RectangleF.X
             lbl_cypImg6.Text = SelectionBoxObj.RectangleF.Y
             lbl_cxgImg6.Text = SelectionBoxObj.RectangleF.Width + lbl_cxpImg6.Text
@@ -181,6 +191,7 @@ Partial Public Class Form1
             )
             'fill rectangle with brush
             e.Graphics.FillRectangle(m_Brush, SelectionBoxObj.RectangleF)
+            m_Brush.Dispose()
             'draw rectangle with custom rectangle for variable thickness
             Dim m_Border As Pen = New Pen(SelectionBoxObj.BorderLineColor, SelectionBoxObj.BorderLineWidth)
             m_Border.DashStyle = SelectionBoxObj.BorderLineType
@@ -191,6 +202,7 @@ Partial Public Class Form1
               SelectionBoxObj.RectangleF.Width, _
               SelectionBoxObj.RectangleF.Height _
             )
+            m_Border.Dispose()
             lbl_cxpImg7.Text = SelectionBoxObj.RectangleF.X
             lbl_cypImg7.Text = SelectionBoxObj.RectangleF.Y
             lbl_cxgImg7.Text = SelectionBoxObj.RectangleF.Width + lbl_cxpImg7.Text
@@ -209,6 +221,7 @@ Partial Public Class Form1
             )
             'fill rectangle with brush
             e.Graphics.FillRectangle(m_Brush, SelectionBoxObj.RectangleF)
+            m_Brush.Dispose()
             'draw rectangle with custom rectangle for variable thickness
             Dim m_Border As Pen = New Pen(SelectionBoxObj.BorderLineColor, SelectionBoxObj.BorderLineWidth)
             m_Border.DashStyle = SelectionBoxObj.BorderLineType
@@ -219,6 +232,7 @@ Partial Public Class Form1
               SelectionBoxObj.RectangleF.Width, _
               SelectionBoxObj.RectangleF.Height _
             )
+            m_Border.Dispose()
             lbl_cxpImg8.Text = SelectionBoxObj.RectangleF.X
             lbl_cypImg8.Text = SelectionBoxObj.RectangleF.Y
             lbl_cxgImg8.Text = SelectionBoxObj.RectangleF.Width + lbl_cxpImg8.Text
@@ -236,6 +250,7 @@ Partial Public Class Form1
             )
             'fill rectangle with brush
             e.Graphics.FillRectangle(m_Brush, SelectionBoxObj.RectangleF)
+            m_Brush.Dispose()
             'draw rectangle with custom rectangle for variable thickness
             Dim m_Border As Pen = New Pen(SelectionBoxObj.BorderLineColor, SelectionBoxObj.BorderLineWidth)
             m_Border.DashStyle = SelectionBoxObj.BorderLineType
@@ -246,6 +261,7 @@ Partial Public Class Form1
               SelectionBoxObj.RectangleF.Width, _
               SelectionBoxObj.RectangleF.Height _
             )
+            m_Border.Dispose()
             lbl_cxpImg9.Text = SelectionBoxObj.RectangleF.X
             lbl_cypImg9.Text = SelectionBoxObj.RectangleF.Y
             lbl_cxgImg9.Text = SelectionBoxObj.RectangleF.Width + lbl_cxpImg9.Text
@@ -263,6 +279,7 @@ Partial Public Class Form1
             )
             'fill rectangle with brush
             e.Graphics.FillRectangle(m_Brush, SelectionBoxObj.RectangleF)
+            m_Brush.Dispose()
             'draw rectangle with custom rectangle for variable thickness
             Dim m_Border As Pen = New Pen(SelectionBoxObj.BorderLineColor, SelectionBoxObj.BorderLineWidth)
             m_Border.DashStyle = SelectionBoxObj.BorderLineType
@@ -273,6 +290,7 @@ Partial Public Class Form1
               SelectionBoxObj.RectangleF.Width, _
               SelectionBoxObj.RectangleF.Height _
             )
+            m_Border.Dispose()
             lbl_cxpImg10.Text = SelectionBoxObj.RectangleF.X
             lbl_cypImg10.Text = SelectionBoxObj.RectangleF.Y
             lbl_cxgImg10.Text = SelectionBoxObj.RectangleF.Width + lbl_cxpImg10.Text
@@ -290,6 +308,7 @@ Partial Public Class Form1
             )
             'fill rectangle with brush
             e.Graphics.FillRectangle(m_Brush, SelectionBoxObj.RectangleF)
+            m_Brush.Dispose()
             'draw rectangle with custom rectangle for variable thickness
             Dim m_Border As Pen = New Pen(SelectionBoxObj.BorderLineColor, SelectionBoxObj.BorderLineWidth)
             m_Border.DashStyle = SelectionBoxObj.BorderLineType
@@ -300,6 +319,7 @@ Partial Public Class Form1
               SelectionBoxObj.RectangleF.Width, _
               SelectionBoxObj.RectangleF.Height _
             )
+            m_Border.Dispose()
             lbl_cxpImg11.Text = SelectionBoxObj.RectangleF.X
             lbl_cypImg11.Text = SelectionBoxObj.RectangleF.Y
             lbl_cxgImg11.Text = SelectionBoxObj.RectangleF.Width + lbl_cxpImg11.Text
@@ -377,10 +397,10 @@ Partial Public Class Form1
             End If
             ' The file is fetched only when it is missing; an existing copy is opened as it is.
             If Not System.IO.File.Exists(ruta) Then
-                ' The arguments are: no user name or password, a progress dialog, a 160 ms
+                ' The arguments are: no user name or password, a progress dialog, a 100 s
                 ' connection timeout, and overwrite on. A failed or cancelled download throws and
                 ' ends in the Catch below.
-                My.Computer.Network.DownloadFile(urlpdf, ruta, "", "", True, 160, True)
+                My.Computer.Network.DownloadFile(urlpdf, ruta, "", "", True, 100000, True)
             End If
             ' Checked again because the file can still be absent at this point.
             If System.IO.File.Exists(ruta) Then

@@ -100,10 +100,11 @@ Partial Public Class Form1
 
                 Dim resultado As DialogResult = .ShowDialog()
                 If resultado = DialogResult.OK Then
-                    Dim zip As New Ionic.Zip.ZipFile(.FileName)
-                    '.AddDirectory(DirectoryPath: String, directoryPathInArchive: String)
-                    zip.AddDirectory(parent, "project\")
-                    zip.Save(.FileName)
+                    Using zip As New Ionic.Zip.ZipFile(.FileName)
+                        '.AddDirectory(DirectoryPath: String, directoryPathInArchive: String)
+                        zip.AddDirectory(parent, "project\")
+                        zip.Save(.FileName)
+                    End Using
                     MsgBox("Guardado Correctamente", vbInformation, "Info")
                     ' The closing handler reads this flag to skip the save prompt.
                     guardado = True
@@ -147,10 +148,12 @@ Partial Public Class Form1
         If txt_ruta.Text <> "" And guardado = False Then
             Dim response As MsgBoxResult = MsgBox("¿Guardar el módulo antes de salir?", MsgBoxStyle.Question + MsgBoxStyle.YesNoCancel, "Salir del editor")
             If response = MsgBoxResult.Yes Then
-                ' End stops the process at once. If saving returns False, the handler carries on
-                ' and the form closes the normal way.
+                ' End stops the process at once. If saving returns False (cancelled or failed),
+                ' the form stays open with the module unsaved.
                 If GuardarDatos() Then
                     End
+                Else
+                    e.Cancel = True
                 End If
             ElseIf response = MsgBoxResult.No Then
                 End

@@ -30,14 +30,16 @@ Partial Public Class Form1
             If Not cbo_id.SelectedIndex = 5000 Then
 
                 Dim Docxml_sCo As New XmlDocument
-                Dim sr3 As StreamReader = New StreamReader(archivoXML, System.Text.Encoding.GetEncoding("UTF-8"))
                 Dim Preguntas As XmlNodeList
                 Dim RespuestasCorrectas As String
 
                 ' With no resolver, external DTDs and entities referenced by the quiz file are not
                 ' fetched.
                 Docxml_sCo.XmlResolver = Nothing
-                Docxml_sCo.Load(sr3)
+                ' The reader is closed as soon as the file is loaded, also when loading fails.
+                Using sr3 As StreamReader = New StreamReader(archivoXML, System.Text.Encoding.GetEncoding("UTF-8"))
+                    Docxml_sCo.Load(sr3)
+                End Using
 
                 Preguntas = Docxml_sCo.SelectNodes("/course/module/level/question")
                 For Each pregunta As XmlNode In Preguntas
@@ -165,7 +167,6 @@ Partial Public Class Form1
                         End If
                     End If
                 Next
-                sr3.Close()
             End If
 
         Catch ex As Exception
@@ -182,14 +183,17 @@ Partial Public Class Form1
             guardado = False
 
             Dim docxml As New XmlDocument
-            Dim sr3 As StreamReader = New StreamReader(archivoXML, System.Text.Encoding.GetEncoding("UTF-8"))
             Dim Preguntas As XmlNodeList
             Dim xmlnewAttribute As XmlAttribute
             Dim newSelelement As XmlNode
             Dim newSelelement4 As XmlNode
 
             docxml.XmlResolver = Nothing
-            docxml.Load(sr3)
+            ' The reader is closed as soon as the file is loaded, so Save can write to the same path
+            ' and a failed edit leaves no file open.
+            Using sr3 As StreamReader = New StreamReader(archivoXML, System.Text.Encoding.GetEncoding("UTF-8"))
+                docxml.Load(sr3)
+            End Using
 
             Preguntas = docxml.SelectNodes("/course/module/level/question")
 
@@ -205,10 +209,9 @@ Partial Public Class Form1
                     'resp3
                     If Not pregunta.LastChild.OuterXml.Contains("resp3") And Not txt_resp3.Text = "" Then
 
-                        ' This picks the question by position, taking id n as the nth question
-                        ' node. The new attribute lands on the node being edited only when the ids
-                        ' run 1, 2, 3 in document order.
-                        newSelelement = Preguntas.Item(cbo_id.Text - 1)
+                        ' The new attribute goes on the question being edited, whatever its
+                        ' position in the document.
+                        newSelelement = pregunta
                         ' CreateAttribute gives an attribute with no value, so the value is set
                         ' after it is appended.
                         xmlnewAttribute = docxml.CreateAttribute("resp3")
@@ -228,7 +231,7 @@ Partial Public Class Form1
                     'resp4
                     If Not pregunta.LastChild.OuterXml.Contains("resp4") And Not txt_resp4.Text = "" Then
 
-                        newSelelement4 = Preguntas.Item(cbo_id.Text - 1)
+                        newSelelement4 = pregunta
                         xmlnewAttribute = docxml.CreateAttribute("resp4")
                         newSelelement4.LastChild.Attributes.Append(xmlnewAttribute)
                         pregunta.LastChild.Attributes.GetNamedItem("resp4").Value = txt_resp4.Text
@@ -278,19 +281,20 @@ Partial Public Class Form1
                         pregunta.LastChild.Attributes.GetNamedItem("correctas").Value = "1-3-4"
                     ElseIf chk1.Checked = False And chk2.Checked = True And chk3.Checked = True And chk4.Checked = True Then
                         pregunta.LastChild.Attributes.GetNamedItem("correctas").Value = "2-3-4"
+                    ElseIf chk1.Checked = True And chk2.Checked = True And chk3.Checked = True And chk4.Checked = True Then
+                        pregunta.LastChild.Attributes.GetNamedItem("correctas").Value = "1-2-3-4"
+                    Else
+                        ' No box checked: no correct answer, which loads back with every box empty.
+                        pregunta.LastChild.Attributes.GetNamedItem("correctas").Value = ""
                     End If
 
                 End If
             Next
 
 
-            ' The reader is closed before saving because it still holds archivoXML open, and Save
-            ' writes back to that same path.
-            sr3.Close()
             ' Save rewrites the whole document, including the questions that were not edited.
             docxml.Save(archivoXML)
 
-            sr3.Dispose()
             MsgBox("Guardado correctamente", vbInformation, "Info")
             cbo_id.Focus()
             ' Packing is enabled only after a save has finished without an exception.
@@ -340,7 +344,6 @@ Partial Public Class Form1
             Dim fiom1 As New IO.FileInfo(OFD1.FileName)
             Dim fiom2 As New IO.FileInfo(direct & fiom1.Name)
             Dim carpetaDirect As String
-            Dim xmlt As XmlTextReader
 
             carpetaDirect = My.Computer.FileSystem.GetParentPath(OFD1.FileName)
 
@@ -402,9 +405,11 @@ Partial Public Class Form1
                 Button2.Enabled = True
 
             End If
-            ' Cleared so a settings file without NModulo or Autor leaves the boxes empty.
+            ' Cleared so a settings file without NModulo or Autor leaves the boxes empty, and a
+            ' module without a settings file is not saved into the previous module's.
             txt_autor_mod.Text = ""
             txt_nombre_mod.Text = ""
+            lbl_config_mod.Text = ""
 
             'sacamos datos xml
 
@@ -412,40 +417,43 @@ Partial Public Class Form1
             ' The settings file is searched for in the same folder as the quiz file.
             configuracionmodX = My.Computer.FileSystem.GetParentPath(txt_ruta.Text)
 
-            ' If no settings file matches, configuracionmodX still holds the folder path.
+            ' If no settings file matches, configuracionmodX still holds the folder path, and there is
+            ' nothing to read.
             For Each sFile1 As String In My.Computer.FileSystem.GetFiles(configuracionmodX, FileIO.SearchOption.SearchTopLevelOnly, "configuracionDemoM*.xml")
                 configuracionmodX = sFile1
                 lbl_config_mod.Text = sFile1
             Next
 
-            xmlt = New XmlTextReader(configuracionmodX)
-            xmlt.XmlResolver = Nothing
-            'colocamos lector en el primer nodo
-            Do While (xmlt.Read())
-                ' Si el tipo de nodo es un elemento
-                ' entonces obtener los atributos del elemento.
-                Select Case xmlt.NodeType
+            If File.Exists(configuracionmodX) Then
+                Using xmlt As New XmlTextReader(configuracionmodX)
+                    xmlt.XmlResolver = Nothing
+                    'colocamos lector en el primer nodo
+                    Do While (xmlt.Read())
+                        ' Si el tipo de nodo es un elemento
+                        ' entonces obtener los atributos del elemento.
+                        Select Case xmlt.NodeType
 
-                    Case XmlNodeType.Element
-                        ' Only attributes of "configuracion" elements are read. If there are
-                        ' several, the later ones overwrite the earlier values.
-                        If xmlt.Name = "configuracion" Then
-                            If xmlt.HasAttributes Then
+                            Case XmlNodeType.Element
+                                ' Only attributes of "configuracion" elements are read. If there are
+                                ' several, the later ones overwrite the earlier values.
+                                If xmlt.Name = "configuracion" Then
+                                    If xmlt.HasAttributes Then
 
-                                'leemos todos los atributos del nodo xmlelement
-                                Do While (xmlt.MoveToNextAttribute())
-                                    If xmlt.Name = "NModulo" Then
-                                        txt_nombre_mod.Text = xmlt.Value
+                                        'leemos todos los atributos del nodo xmlelement
+                                        Do While (xmlt.MoveToNextAttribute())
+                                            If xmlt.Name = "NModulo" Then
+                                                txt_nombre_mod.Text = xmlt.Value
+                                            End If
+                                            If xmlt.Name = "Autor" Then
+                                                txt_autor_mod.Text = xmlt.Value
+                                            End If
+                                        Loop
                                     End If
-                                    If xmlt.Name = "Autor" Then
-                                        txt_autor_mod.Text = xmlt.Value
-                                    End If
-                                Loop
-                            End If
-                        End If
-                End Select
-            Loop
-            xmlt.Close()
+                                End If
+                        End Select
+                    Loop
+                End Using
+            End If
             TabControl1.Enabled = True
         Else
             txt_ruta.Text = ""

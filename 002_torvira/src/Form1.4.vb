@@ -20,7 +20,7 @@ Partial Public Class Form1
             txt_resp4.Text = ""
             ts_pbar.Value = 0
             cbo_idI.Items.Clear()
-            txt_pregunta.Text = ""
+            txt_preguntaI.Text = ""
             txt_resp1I.Text = ""
             txt_resp2I.Text = ""
             txt_resp3I.Text = ""
@@ -88,9 +88,10 @@ Partial Public Class Form1
                 TabControl1.SelectedIndex = 1
                 Dim xmlDoc1 As New XmlDocument
                 ' Reading through a StreamReader decodes the file as UTF-8, whatever encoding the
-                ' XML declaration names.
-                Dim reader1 As New StreamReader(archivoXML, System.Text.Encoding.GetEncoding("UTF-8"))
-                xmlDoc1.Load(reader1)
+                ' XML declaration names. The reader is closed as soon as the file is loaded.
+                Using reader1 As New StreamReader(archivoXML, System.Text.Encoding.GetEncoding("UTF-8"))
+                    xmlDoc1.Load(reader1)
+                End Using
                 ' Only question elements at exactly course/module/level are listed. Each needs
                 ' type and id attributes. If one is missing, GetNamedItem returns Nothing and the
                 ' loop stops in the Catch.
@@ -115,9 +116,7 @@ Partial Public Class Form1
                 Next
 
                 cbo_id.Focus()
-                reader1.Close()
-                ' Runs after the reader is closed. With no type C question the list is empty, so
-                ' this assignment throws and the Catch reports it, instead of the "Ninguna
+                ' With no type C question the list is empty, so this assignment throws and the Catch reports it, instead of the "Ninguna
                 ' pregunta" notice the other types show.
                 cbo_id.SelectedIndex = 0
 
@@ -129,8 +128,9 @@ Partial Public Class Form1
                 Me.Size = New Size(717, 693)
                 TabControl1.SelectedIndex = 3
                 Dim xmlDoc2 As New XmlDocument
-                Dim reader2 As New StreamReader(archivoXML, System.Text.Encoding.GetEncoding("UTF-8"))
-                xmlDoc2.Load(reader2)
+                Using reader2 As New StreamReader(archivoXML, System.Text.Encoding.GetEncoding("UTF-8"))
+                    xmlDoc2.Load(reader2)
+                End Using
                 Dim xmlNodeList2 As XmlNodeList = xmlDoc2.SelectNodes("/course/module/level/question")
                 Dim total_nodes2 As Integer = xmlNodeList2.Count
                 ts_pbar.Step = 100 / xmlNodeList2.Count + 1
@@ -149,10 +149,8 @@ Partial Public Class Form1
                 ' keep the blank values set above.
                 If contador = 0 Then
                     MsgBox("Ninguna pregunta encontrada." & vbCrLf & "Crea una pregunta nueva para empezar.", MsgBoxStyle.Exclamation, "Aviso")
-                    reader2.Close()
                 Else
                     cbo_tipoB.Focus()
-                    reader2.Close()
                     cbo_tipoB.SelectedIndex = 0
                 End If
 
@@ -167,8 +165,9 @@ Partial Public Class Form1
                 gp1.Visible = False
                 TabControl1.SelectedIndex = 2
                 Dim xmlDoc3 As New XmlDocument
-                Dim reader3 As New StreamReader(archivoXML, System.Text.Encoding.GetEncoding("UTF-8"))
-                xmlDoc3.Load(reader3)
+                Using reader3 As New StreamReader(archivoXML, System.Text.Encoding.GetEncoding("UTF-8"))
+                    xmlDoc3.Load(reader3)
+                End Using
                 Dim xmlNodeList3 As XmlNodeList = xmlDoc3.SelectNodes("/course/module/level/question")
                 ts_pbar.Step = 100 / xmlNodeList3.Count + 1
                 contador = 0
@@ -184,10 +183,8 @@ Partial Public Class Form1
 
                 If contador = 0 Then
                     MsgBox("Ninguna pregunta encontrada." & vbCrLf & "Crea una pregunta nueva para empezar.", MsgBoxStyle.Exclamation, "Aviso")
-                    reader3.Close()
                 Else
                     cbo_idI.Focus()
-                    reader3.Close()
                     ' Setting the index raises cbo_idI_SelectedIndexChanged_1, which reopens the
                     ' file and fills the fields with the first image question.
                     cbo_idI.SelectedIndex = 0
@@ -229,8 +226,9 @@ Partial Public Class Form1
             btn_guardarcambiosI.Enabled = True
             If cbo_idI.SelectedIndex <> 5000 Then
                 Dim xmlDoc As New XmlDocument
-                Dim reader As New StreamReader(archivoXML, System.Text.Encoding.GetEncoding("UTF-8"))
-                xmlDoc.Load(reader)
+                Using reader As New StreamReader(archivoXML, System.Text.Encoding.GetEncoding("UTF-8"))
+                    xmlDoc.Load(reader)
+                End Using
                 Dim xmlNodeList As XmlNodeList = xmlDoc.SelectNodes("/course/module/level/question")
 
                 For Each xmlNode As XmlNode In xmlNodeList
@@ -259,7 +257,10 @@ Partial Public Class Form1
                         ' ruta_imagenI_vieja keeps it for the rename on save.
                         ruta_imagenI_vieja = lbl_ruta_imagenI.Text.Replace("/", IO.Path.DirectorySeparatorChar)
 
-                        pb_tipoI.Image = New Bitmap(Image.FromFile(IO.Path.Combine(My.Computer.FileSystem.GetParentPath(txt_ruta.Text), ruta_imagenI_vieja)))
+                        ' The copy is shown and the file released, so a save can rename it.
+                        Using enArchivo As Image = Image.FromFile(IO.Path.Combine(My.Computer.FileSystem.GetParentPath(txt_ruta.Text), ruta_imagenI_vieja))
+                            pb_tipoI.Image = New Bitmap(enArchivo)
+                        End Using
 
                         'Extraer correctas
                         Dim correctas As String = xmlNode.LastChild.Attributes.GetNamedItem("correctas").Value
@@ -320,7 +321,6 @@ Partial Public Class Form1
 
                     End If
                 Next
-                reader.Close()
             End If
         Catch ex As Exception
             MsgBox("Error (cbo_idI): " & ex.ToString, MsgBoxStyle.Critical, "ERROR")
@@ -339,7 +339,10 @@ Partial Public Class Form1
         ' ruta_imagenI_nueva and copied into the quiz folder only on save.
         If Dialogo.FileNames.Length > 0 Then
             For Each ruta_img In Dialogo.FileNames
-                pb_tipoI.Image = Image.FromFile(ruta_img)
+                ' A copy is shown, so the chosen file is not kept open.
+                Using elegida As Image = Image.FromFile(ruta_img)
+                    pb_tipoI.Image = New Bitmap(elegida)
+                End Using
                 ruta_imagenI_nueva = ruta_img
             Next
         End If
@@ -350,8 +353,11 @@ Partial Public Class Form1
         Try
             guardado = False
             Dim xmlDoc As New XmlDocument
-            Dim reader As New StreamReader(archivoXML, System.Text.Encoding.GetEncoding("UTF-8"))
-            xmlDoc.Load(reader)
+            ' The reader is closed as soon as the file is loaded, so Save can write to the same path
+            ' and a failed edit leaves no file open.
+            Using reader As New StreamReader(archivoXML, System.Text.Encoding.GetEncoding("UTF-8"))
+                xmlDoc.Load(reader)
+            End Using
             Dim xmlNodeList As XmlNodeList = xmlDoc.SelectNodes("/course/module/level/question")
             For Each xmlNode As XmlNode In xmlNodeList
                 ' Matches on the id text shown in the combo, so edits go to the question chosen
@@ -362,7 +368,7 @@ Partial Public Class Form1
                     xmlNode.LastChild.Attributes.GetNamedItem("resp2").Value = txt_resp2I.Text
 
                     If Not (xmlNode.LastChild.OuterXml.Contains("resp3")) And (txt_resp3I.Text <> "") Then
-                        Dim xmlNodo As XmlNode = xmlNodeList.Item(cbo_idI.Text - 1)
+                        Dim xmlNodo As XmlNode = xmlNode
                         Dim attr As XmlAttribute = xmlDoc.CreateAttribute("resp3")
                         xmlNodo.LastChild.Attributes.Append(attr)
 
@@ -375,7 +381,7 @@ Partial Public Class Form1
                     End If
 
                     If Not (xmlNode.LastChild.OuterXml.Contains("resp4")) And (txt_resp4I.Text <> "") Then
-                        Dim xmlNodo As XmlNode = xmlNodeList.Item(cbo_idI.Text - 1)
+                        Dim xmlNodo As XmlNode = xmlNode
                         Dim attr As XmlAttribute = xmlDoc.CreateAttribute("resp4")
                         xmlNodo.LastChild.Attributes.Append(attr)
 
@@ -452,12 +458,14 @@ Partial Public Class Form1
                         xmlNode.LastChild.Attributes.GetNamedItem("correctas").Value = "1-3-4"
                     ElseIf chk1I.Checked = False And chk2I.Checked = True And chk3I.Checked = True And chk4I.Checked = True Then
                         xmlNode.LastChild.Attributes.GetNamedItem("correctas").Value = "2-3-4"
+                    ElseIf chk1I.Checked = True And chk2I.Checked = True And chk3I.Checked = True And chk4I.Checked = True Then
+                        xmlNode.LastChild.Attributes.GetNamedItem("correctas").Value = "1-2-3-4"
+                    Else
+                        ' No box checked: no correct answer, which loads back with every box empty.
+                        xmlNode.LastChild.Attributes.GetNamedItem("correctas").Value = ""
                     End If
                 End If
             Next
-            ' The reader must be closed before Save. It still holds archivoXML open for reading,
-            ' and writing to the same path while it is open fails with an IOException.
-            reader.Close()
 
             xmlDoc.Save(archivoXML)
             MsgBox("Guardado correctamente", MsgBoxStyle.Information, "Info")

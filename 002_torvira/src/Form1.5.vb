@@ -11,8 +11,11 @@ Partial Public Class Form1
             Dim ipNode As XmlNode
             Dim nl As XmlNodeList
             Dim atr As XmlAttribute
-            Dim sr As StreamReader = New StreamReader(lbl_config_mod.Text, Encoding.GetEncoding("UTF-8"))
-            xmlUsuarios.Load(sr)
+            ' The reader is closed as soon as the file is loaded, so Save can write to the same path
+            ' and a failed edit leaves no file open.
+            Using sr As StreamReader = New StreamReader(lbl_config_mod.Text, Encoding.GetEncoding("UTF-8"))
+                xmlUsuarios.Load(sr)
+            End Using
 
             nl = xmlUsuarios.SelectNodes("/configuracion")
             ' The absolute path only matches a root element named configuracion; otherwise ipNode
@@ -20,7 +23,7 @@ Partial Public Class Form1
             ipNode = xmlUsuarios.DocumentElement.SelectSingleNode("/configuracion")
             ipNode.Attributes.GetNamedItem("NModulo").Value = txt_nombre_mod.Text
 
-            If ipNode.OuterXml.Contains("Autor") Then
+            If ipNode.Attributes.GetNamedItem("Autor") IsNot Nothing Then
                 ipNode.Attributes.GetNamedItem("Autor").Value = txt_autor_mod.Text
             Else
                 atr = xmlUsuarios.CreateAttribute("Autor")
@@ -30,9 +33,6 @@ Partial Public Class Form1
                 ipNode.Attributes.GetNamedItem("Autor").Value = txt_autor_mod.Text
             End If
 
-            ' Load has already read the whole file into memory, so the reader is closed here to
-            ' release the file before Save writes to the same path.
-            sr.Close()
             xmlUsuarios.Save(lbl_config_mod.Text)
             MsgBox("Guardado correctamente", MsgBoxStyle.Information, "Info")
             ' Packing is enabled only after the settings file has been saved without error.
@@ -65,8 +65,9 @@ Partial Public Class Form1
     Private Sub btn_nuevo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_nuevo.Click
         Try
             Dim xmlUsuarios As New XmlDocument
-            Dim sr As StreamReader = New StreamReader(archivoXML, Encoding.GetEncoding("UTF-8"))
-            xmlUsuarios.Load(sr)
+            Using sr As StreamReader = New StreamReader(archivoXML, Encoding.GetEncoding("UTF-8"))
+                xmlUsuarios.Load(sr)
+            End Using
 
             Dim nl As XmlNodeList
             nl = xmlUsuarios.SelectNodes("/course/module/level/question")
@@ -85,8 +86,6 @@ Partial Public Class Form1
             ' This returns the first level only, so new questions always go there.
             grupo = xmlUsuarios.DocumentElement.SelectSingleNode("/course/module/level")
             grupo.AppendChild(dfrag)
-            ' Closed before Save so the file is not still held open by the reader.
-            sr.Close()
             xmlUsuarios.Save(archivoXML)
 
             Button2.PerformClick()
@@ -101,8 +100,9 @@ Partial Public Class Form1
     Private Sub btn_nuevoI_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_nuevoI.Click
         Try
             Dim xmlUsuarios As New XmlDocument
-            Dim sr As StreamReader = New StreamReader(archivoXML, Encoding.GetEncoding("UTF-8"))
-            xmlUsuarios.Load(sr)
+            Using sr As StreamReader = New StreamReader(archivoXML, Encoding.GetEncoding("UTF-8"))
+                xmlUsuarios.Load(sr)
+            End Using
 
             Dim nl As XmlNodeList
             nl = xmlUsuarios.SelectNodes("/course/module/level/question")
@@ -112,6 +112,8 @@ Partial Public Class Form1
             ' Drops the last four characters, so "modulo.xml" becomes "modulo". A name shorter
             ' than four characters makes Left throw, which goes to the Catch.
             img = Microsoft.VisualBasic.Left(img, Len(img) - 4)
+            ' Escaped, so a name with an apostrophe or an ampersand keeps the markup well-formed.
+            img = System.Security.SecurityElement.Escape(img)
             Dim strOuterXml As String = "<question id='" & nid + 1 & "' nivel='0' Text='pregunta' type='I' Image1='Imagenes/" & img & "/noimage.jpg'>" & lineas
             strOuterXml += "        <camino id='" & nid + 1 & "' resp1='1' resp2='2' resp3='3' resp4='4' correctas='1-2-3-4' />" & lineas
             strOuterXml += "      </question>"
@@ -121,7 +123,6 @@ Partial Public Class Form1
             Dim grupo As XmlNode
             grupo = xmlUsuarios.DocumentElement.SelectSingleNode("/course/module/level")
             grupo.AppendChild(dfrag)
-            sr.Close()
             xmlUsuarios.Save(archivoXML)
             Button2.PerformClick()
             cbo_idI.SelectedIndex = cbo_idI.Items.Count - 1

@@ -31,14 +31,15 @@ Partial Public Class Form1
                 Dim x_doc As XmlDocument
                 Dim x_nodos As XmlNodeList
                 Dim x_nodo As XmlNode
-                Dim LeerXml As StreamReader
 
                 'LOADING XML FILE
                 x_doc = New XmlDocument
                 ' The file is decoded as UTF-8 whatever encoding the XML declaration names,
                 ' because the document is loaded from a text reader rather than from the path.
-                LeerXml = New StreamReader(archivoXML, System.Text.Encoding.GetEncoding("UTF-8"))
-                x_doc.Load(LeerXml)
+                ' The reader is closed as soon as the file is loaded, also when loading fails.
+                Using LeerXml As New StreamReader(archivoXML, System.Text.Encoding.GetEncoding("UTF-8"))
+                    x_doc.Load(LeerXml)
+                End Using
                 ' Only questions at exactly course/module/level/question are searched; a question
                 ' nested any other way is never found.
                 x_nodos = x_doc.SelectNodes("/course/module/level/question")
@@ -628,8 +629,6 @@ Partial Public Class Form1
                 TabControl2.SelectedIndex = 5
                 TabControl2.SelectedIndex = 0
                 cbo_tipoB.Focus()
-                ' The reader stays open until the whole search and every image load have finished.
-                LeerXml.Close()
 
             End If
 

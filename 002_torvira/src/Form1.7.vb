@@ -15,17 +15,17 @@ Partial Public Class Form1
         Dim retorno As XmlNode
         Dim NumPreguntas As Integer
         Dim NombreZip As String
-        Dim lector As StreamReader
         Dim rutaimages As String
         Dim Crlf As String
         Try
             'abrimos el documento  
             xmlDoc = New XmlDocument()
 
-            ' The reader keeps the file open, so it must be closed before Save rewrites the same
-            ' path.
-            lector = New System.IO.StreamReader(archivoXML, System.Text.Encoding.GetEncoding("UTF-8"))
-            xmlDoc.Load(lector)
+            ' The reader is closed as soon as the file is loaded, so Save can rewrite the same path
+            ' and a failed edit leaves no file open.
+            Using lector As New System.IO.StreamReader(archivoXML, System.Text.Encoding.GetEncoding("UTF-8"))
+                xmlDoc.Load(lector)
+            End Using
 
             'Obtenemos las preguntas que existen 
             Questions = xmlDoc.SelectNodes("/course/module/level/question")
@@ -37,6 +37,8 @@ Partial Public Class Form1
             ' Drops the four-character extension: "curso1.zip" gives "curso1". A shorter name
             ' makes Left throw, which the Catch reports.
             NombreZip = Microsoft.VisualBasic.Left(NombreZip, Len(NombreZip) - 4)
+            ' Escaped, so a name with an apostrophe or an ampersand keeps the markup well-formed.
+            NombreZip = System.Security.SecurityElement.Escape(NombreZip)
             rutaimages = "Imagenes/" + NombreZip + "/noimage.jpg"
             Crlf = Environment.NewLine()
 
@@ -58,9 +60,6 @@ Partial Public Class Form1
             ' Only the first level receives the question; with no level, retorno is Nothing and
             ' the append throws.
             retorno.AppendChild(nuevaPregunta)
-
-            'cerramos StreamReader 
-            lector.Close()
 
             'guardamos los cambios 
             xmlDoc.Save(archivoXML)

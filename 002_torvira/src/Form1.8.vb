@@ -23,13 +23,14 @@ Partial Public Class Form1
             ''Aki comienza la pedda!!
             Dim m_xmld As XmlDocument
             Dim m_nodelist As XmlNodeList
-            Dim m_srr As IO.StreamReader
             m_xmld = New XmlDocument()
             'funcion para poder guardar los acentos del XML con el lenguaje de comandos de  VB6
             'incluir -> asigna el archivo entero a un string cdo nos mete el xml mediante el commandos strings de VB6
-            m_srr = New IO.StreamReader(archivoXML, System.Text.Encoding.GetEncoding("UTF-8"))
-
-            m_xmld.Load(m_srr)
+            ' The reader is closed as soon as the file is loaded, so Save can write to the same path
+            ' and a failed edit leaves no file open.
+            Using m_srr As New IO.StreamReader(archivoXML, System.Text.Encoding.GetEncoding("UTF-8"))
+                m_xmld.Load(m_srr)
+            End Using
             ' Only question elements at exactly course/module/level depth are edited. Questions
             ' placed any other way in the file are not found and keep their old values.
             m_nodelist = m_xmld.SelectNodes("/course/module/level/question")
@@ -812,11 +813,8 @@ Partial Public Class Form1
             Next
 
             'loo mismo pa todes
-            m_srr.Close()
-            ' The reader opened on the course file is closed just above this line because it still
-            ' holds that file open for reading. Saving to the same path while it is open fails
-            ' with a sharing error. The whole document is written back in one call, so the XML
-            ' gets either every edit of this click or none of them.
+            ' The whole document is written back in one call, so the XML gets either every edit
+            ' of this click or none of them.
             m_xmld.Save(archivoXML)
 
             ' The selected index is taken before Button2 reloads the list, so that the edited

@@ -116,8 +116,10 @@ Partial Public Class Form1
       Dim xnList11 As XmlNodeList
       ' The text is decoded as UTF-8 unless a byte order mark says otherwise. The encoding named
       ' in the XML declaration is not used when loading from a reader.
-      Dim file11 As New System.IO.StreamReader(txt_ruta.Text, System.Text.Encoding.GetEncoding("UTF-8"))
-      xml111.Load(file11)
+      ' The reader is closed as soon as the file is loaded, also when loading fails.
+      Using file11 As New System.IO.StreamReader(txt_ruta.Text, System.Text.Encoding.GetEncoding("UTF-8"))
+         xml111.Load(file11)
+      End Using
       ' The resets below run once per question node. With no question in the file, the on-screen
       ' step is not cleared either, but the file is still rewritten.
       xnList11 = xml111.SelectNodes("/course/module/level/question")
@@ -321,9 +323,6 @@ Partial Public Class Form1
             End If
          End If
       Next
-      ' The reader has to be closed before saving to the same path. While it holds the file open,
-      ' Save cannot write to it.
-      file11.Close()
       xml111.Save(txt_ruta.Text)
    End Sub
 
@@ -615,9 +614,11 @@ Partial Public Class Form1
          ' Start and end colours are the same, so the gradient paints a solid fill.
          Dim oFill As Brush = New System.Drawing.Drawing2D.LinearGradientBrush(SelectionBoxObj.RectangleF, SelectionBoxObj.FillColor, SelectionBoxObj.FillColor, System.Drawing.Drawing2D.LinearGradientMode.Vertical)
          e.Graphics.FillRectangle(oFill, SelectionBoxObj.RectangleF)
+         oFill.Dispose()
          Dim oPen As New Pen(SelectionBoxObj.BorderLineColor, SelectionBoxObj.BorderLineWidth)
          oPen.DashStyle = SelectionBoxObj.BorderLineType
          e.Graphics.DrawRectangle(oPen, SelectionBoxObj.RectangleF.X, SelectionBoxObj.RectangleF.Y, SelectionBoxObj.RectangleF.Width, SelectionBoxObj.RectangleF.Height)
+         oPen.Dispose()
          ' cxp and cyp hold the top-left corner; cxg and cyg hold the bottom-right corner, not a
          ' size.
          lbl_cxpImg1.Text = SelectionBoxObj.RectangleF.X

@@ -58,17 +58,19 @@ Public Class Form_imagen
         Dim newbmp As Image = picClipB.Image
 
         ' calculate image size
-        Dim newImgWidth As Integer = Convert.ToInt32(newbmp.HorizontalResolution * ZoomValue) / 100
-        Dim newImgHeight As Integer = Convert.ToInt32((newbmp.VerticalResolution * ZoomValue) / 100)
+        Dim newImgWidth As Integer = Convert.ToInt32(newbmp.Width * ZoomValue) / 100
+        Dim newImgHeight As Integer = Convert.ToInt32((newbmp.Height * ZoomValue) / 100)
 
         ' The scaling happens in this constructor, before any Graphics setting below is applied.
         Dim bmpImage As New Bitmap(newbmp, newImgWidth, newImgHeight)
         Dim gr As Graphics = Graphics.FromImage(bmpImage)
         gr.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
+        gr.Dispose()
 
         ' load the image
         picClipB.Image = Nothing
         picClipB.Image = bmpImage
+        newbmp.Dispose()
 
     End Sub
     ''' <summary>
@@ -80,11 +82,11 @@ Public Class Form_imagen
     End Function
 
     Private Sub Form_imagen_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
-        ' The prompt appears only when the user closes the form. Other close reasons skip it.
-        ' Answering Yes opens the save dialog, and the form closes even if that dialog is
-        ' cancelled.
+        ' The prompt appears only when the user closes the form with a picture in it. Other close
+        ' reasons skip it. Answering Yes opens the save dialog, and the form closes even if that
+        ' dialog is cancelled.
         If (e.CloseReason = CloseReason.UserClosing) Then
-            If Not Guardado Then
+            If Not Guardado And picClipB.Image IsNot Nothing Then
                 If MessageBox.Show("La imagen no se ha guardado." + vbCrLf + "¿Quieres guardarla?", "Herramientas de imagen", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then btnGuardar_Click(Nothing, Nothing)
             End If
         End If
@@ -163,13 +165,13 @@ Public Class Form_imagen
             Dim extension As String
             If .ShowDialog() = Windows.Forms.DialogResult.OK Then
                 ' The format follows the extension typed in the name, not the selected filter. A
-                ' name with any other extension writes no file.
+                ' name with any other extension is written as PNG, as Guardar does.
                 extension = IO.Path.GetExtension(.FileName).ToLower()
                 Select Case extension
-                    Case ".png"
-                        picClipB.Image.Save(.FileName, ImageFormat.Png)
                     Case ".jpg", ".jpeg"
                         picClipB.Image.Save(.FileName, ImageFormat.Jpeg)
+                    Case Else
+                        picClipB.Image.Save(.FileName, ImageFormat.Png)
                 End Select
                 labelInfo.Text = guardadoComo + IO.Path.GetFileName(.FileName)
                 Guardado = True
@@ -264,8 +266,11 @@ Public Class Form_imagen
                     cropY = e.Y
                     Dim cropPen2 As New Pen(Color.White, 2)
                     cropPen2.DashStyle = Drawing2D.DashStyle.Solid
-                    picClipB.CreateGraphics().DrawRectangle(cropPen, e.X, e.Y, 440, 250)
+                    ' The previous outline is erased first, then the new one drawn.
                     picClipB.Refresh()
+                    Using g As Graphics = picClipB.CreateGraphics()
+                        g.DrawRectangle(cropPen, e.X, e.Y, 440, 250)
+                    End Using
                     labelInfo.Text = e.X & "," & e.Y
                 End If
 
@@ -277,14 +282,18 @@ Public Class Form_imagen
                     cropHeight = e.Y - cropY
                     labelInfo.Text = "Tamaño captura " & cropWidth & "x" & cropHeight
                     ToolStrip1.Refresh()
-                    picClipB.CreateGraphics().DrawRectangle(cropPen, cropX, cropY, cropWidth, cropHeight)
-                    picClipB.CreateGraphics().FillRectangle(Brushes.Violet, cropX, cropY, cropWidth, cropHeight)
+                    Using g As Graphics = picClipB.CreateGraphics()
+                        g.DrawRectangle(cropPen, cropX, cropY, cropWidth, cropHeight)
+                        g.FillRectangle(Brushes.Violet, cropX, cropY, cropWidth, cropHeight)
+                    End Using
                 ElseIf e.Button = Windows.Forms.MouseButtons.Left And btnRecuadro.Enabled = False And btnSeleccion.Enabled = True Then
                     picClipB.Refresh()
                     cropWidth2 = e.X - cropX2
                     cropHeight2 = e.Y - cropY2
-                    picClipB.CreateGraphics().DrawRectangle(cropPen, cropX2, cropY2, cropWidth2, cropHeight2)
-                    picClipB.CreateGraphics().FillRectangle(Brushes.Transparent, cropX2, cropY2, cropWidth2, cropHeight2)
+                    Using g As Graphics = picClipB.CreateGraphics()
+                        g.DrawRectangle(cropPen, cropX2, cropY2, cropWidth2, cropHeight2)
+                        g.FillRectangle(Brushes.Transparent, cropX2, cropY2, cropWidth2, cropHeight2)
+                    End Using
                 End If
 
             End If
@@ -324,6 +333,8 @@ Public Class Form_imagen
                 imgGraph.PixelOffsetMode = Drawing2D.PixelOffsetMode.HighQuality
                 imgGraph.CompositingQuality = Drawing2D.CompositingQuality.HighQuality
                 imgGraph.DrawImage(newClone, 0, 0, cloneRect, GraphicsUnit.Pixel)
+                imgGraph.Dispose()
+                newClone.Dispose()
 
                 Dim d As String = My.Computer.FileSystem.SpecialDirectories.Temp
                 If Not d.EndsWith(IO.Path.DirectorySeparatorChar) Then d += IO.Path.DirectorySeparatorChar
@@ -382,7 +393,7 @@ Public Class Form_imagen
                 cropBitmap.Save(Form1.ruta_imagenI_nueva, ImageFormat.Jpeg)
 
                 'BOTON SELECCIONADO
-            ElseIf btnSeleccion.Enabled = True And e.Button = Windows.Forms.MouseButtons.Left Then
+            ElseIf btnRecuadro.Enabled = False And e.Button = Windows.Forms.MouseButtons.Left Then
                 ' Box mode burns the rectangle permanently into a copy scaled to the picture box
                 ' size and replaces the displayed image. Only undo from the clipboard brings back
                 ' the earlier image.
@@ -391,6 +402,9 @@ Public Class Form_imagen
                 Dim gr As Graphics = Graphics.FromImage(bmp)
                 Dim r As New Pen(ColorDialog1.Color, 3)
                 gr.DrawRectangle(r, cropX2, cropY2, cropWidth2, cropHeight2)
+                gr.Dispose()
+                r.Dispose()
+                Newimage.Dispose()
                 picClipB.Image = bmp
 
                 btnDeshacer.Enabled = True
@@ -408,7 +422,7 @@ Public Class Form_imagen
         panelPic.AutoScroll = True
         panelPic.Size = New System.Drawing.Size(Me.Size.Width - 11, Me.Size.Height - 108)
         panelPic.Location = New System.Drawing.Point(0, 50)
-        picClipB.Size = picClipB.Image.Size
+        If picClipB.Image IsNot Nothing Then picClipB.Size = picClipB.Image.Size
     End Sub
 
     Private Sub btnEncajar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEncajar.Click

@@ -19,7 +19,7 @@ Public Class ftpupload
             ftpRequest.UseBinary = True
             ftpRequest.UsePassive = False
 
-            Dim fileBytes As Byte() = System.IO.File.ReadAllBytes(txt_file.Text)
+            Dim fileBytes As Byte() = System.IO.File.ReadAllBytes(e.Argument)
             Dim uploadStream As IO.Stream = ftpRequest.GetRequestStream
             Dim offset As Integer = 0
             Dim chunk As Integer
@@ -33,12 +33,19 @@ Public Class ftpupload
             Next
             uploadStream.Close()
             uploadStream.Dispose()
-            MsgBox("(" & nombre & ")" & " Se compartió correctamente." & Environment.NewLine & "Cuando el administrador lo apruebe aparecerá para descargar.", MsgBoxStyle.Information, "Aviso")
-            btnUpload.Enabled = False
-            Me.Hide()
+            e.Result = True
         Catch ex As Exception
             MsgBox("Error: " & ex.ToString)
         End Try
+    End Sub
+
+    ''' <summary>The form is told of a finished upload on its own thread, not the worker's.</summary>
+    Private Sub bWorker_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bWorker.RunWorkerCompleted
+        If e.Result = True Then
+            MsgBox("(" & nombre & ")" & " Se compartió correctamente." & Environment.NewLine & "Cuando el administrador lo apruebe aparecerá para descargar.", MsgBoxStyle.Information, "Aviso")
+            btnUpload.Enabled = False
+            Me.Hide()
+        End If
     End Sub
 
     Private Sub bWorker_ProgressChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs) Handles bWorker.ProgressChanged
@@ -81,7 +88,8 @@ Public Class ftpupload
     End Sub
 
     Private Sub btnUpload_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUpload.Click
-        bWorker.RunWorkerAsync()
+        ' A click while an upload is running starts no second one.
+        If Not bWorker.IsBusy Then bWorker.RunWorkerAsync(txt_file.Text)
     End Sub
 
     Private Sub btn_salir_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_salir.Click
