@@ -66,26 +66,8 @@ Public Class EditorImagenTests
                      Assert.True(File.Exists(Path.Combine(Carpeta(), "_viejo" & Path.GetFileName(nueva))))
                      Assert.Equal("Imagenes/ofimatica_tema1/" & Path.GetFileName(otra), Pregunta("3").Attributes("Image1").Value)
                      Assert.Equal("Juegos", Pregunta("4").FirstChild.Attributes("resp4").Value)
-                     ' All four answers, then none.
-                     For Each marcadas As Boolean In {True, False}
-                         For Each c As CheckBox In {Editor.chk1I, Editor.chk2I, Editor.chk3I, Editor.chk4I}
-                             c.Checked = marcadas
-                         Next
-                         Editor.btn_guardarcambiosI.PerformClick()
-                         Assert.Equal(If(marcadas, "1-2-3-4", ""), Pregunta("3").FirstChild.Attributes("correctas").Value)
-                     Next
-                     ' A question without correctas can be neither shown nor saved; the others still save.
-                     d = Xml()
-                     d.SelectSingleNode("//question[@id='4']/camino").Attributes.RemoveNamedItem("correctas")
-                     d.Save(Editor.archivoXML)
-                     Dialogos.Responder()
-                     For Each guardar As Boolean In {False, True}
-                         Editor.cbo_idI.SelectedItem = "4"
-                         If guardar Then Editor.btn_guardarcambiosI.PerformClick()
-                         Editor.cbo_idI.SelectedItem = "3"
-                         Editor.btn_guardarcambiosI.PerformClick()
-                     Next
-                     Assert.Equal({False, True, False, False, True}, Dialogos.Mensajes.Select(Function(m) m = "Guardado correctamente"))
+                     TodasYNinguna({Editor.chk1I, Editor.chk2I, Editor.chk3I, Editor.chk4I}, Editor.btn_guardarcambiosI, "3")
+                     UnaRotaNoImpideGuardarOtra("correctas", Editor.cbo_idI, Editor.btn_guardarcambiosI, "4", "3")
                  End Sub)
     End Sub
 
@@ -157,18 +139,7 @@ Public Class EditorImagenTests
                      Assert.Equal("Imagenes/ofimatica_tema1/" & Path.GetFileName(nueva), caminos(2).Attributes("Imagen").Value)
                      Assert.True(File.Exists(Path.Combine(Carpeta(), Path.GetFileName(nueva))))
                      Assert.Equal("Guarda el archivo", Pregunta("5").Attributes("Text").Value)
-                     ' A question whose step has no Ultimo can be neither shown nor saved; the others still save.
-                     Dim d As XmlDocument = Xml()
-                     d.SelectSingleNode("//question[@id='6']/camino").Attributes.RemoveNamedItem("Ultimo")
-                     d.Save(Editor.archivoXML)
-                     Dialogos.Responder()
-                     For Each guardar As Boolean In {False, True}
-                         Editor.cbo_tipoB.SelectedItem = "6"
-                         If guardar Then Editor.btn_guardarcambiosB.PerformClick()
-                         Editor.cbo_tipoB.SelectedItem = "5"
-                         Editor.btn_guardarcambiosB.PerformClick()
-                     Next
-                     Assert.Equal({False, True, False, False, True}, Dialogos.Mensajes.Select(Function(m) m = "Guardado correctamente"))
+                     UnaRotaNoImpideGuardarOtra("Ultimo", Editor.cbo_tipoB, Editor.btn_guardarcambiosB, "6", "5")
                  End Sub)
     End Sub
 

@@ -59,6 +59,35 @@ Public Class EditorModuloTests
         Return Xml().SelectSingleNode("/course/module/level/question[@id='" & id & "']")
     End Function
 
+    ''' <summary>Checks all four answers and saves, then none and saves; correctas follows.</summary>
+    Friend Shared Sub TodasYNinguna(ByVal casillas As CheckBox(), ByVal guardar As Button, ByVal id As String)
+        For Each marcadas As Boolean In {True, False}
+            For Each c As CheckBox In casillas
+                c.Checked = marcadas
+            Next
+            guardar.PerformClick()
+            Assert.Equal(If(marcadas, "1-2-3-4", ""), Pregunta(id).FirstChild.Attributes("correctas").Value)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Takes an attribute off the first step of question rota, which then can be neither shown nor
+    ''' saved; picking or saving it leaves no file open, so question buena still saves after each.
+    ''' </summary>
+    Friend Shared Sub UnaRotaNoImpideGuardarOtra(ByVal atributo As String, ByVal combo As ComboBox, ByVal guardar As Button, ByVal rota As String, ByVal buena As String)
+        Dim d As XmlDocument = Xml()
+        d.SelectSingleNode("//question[@id='" & rota & "']/camino").Attributes.RemoveNamedItem(atributo)
+        d.Save(Editor.archivoXML)
+        Dialogos.Responder()
+        For Each conGuardar As Boolean In {False, True}
+            combo.SelectedItem = rota
+            If conGuardar Then guardar.PerformClick()
+            combo.SelectedItem = buena
+            guardar.PerformClick()
+        Next
+        Assert.Equal({False, True, False, False, True}, Dialogos.Mensajes.Select(Function(m) m = "Guardado correctamente"))
+    End Sub
+
     Friend Shared Sub Cargar(ByVal tipo As RadioButton)
         tipo.Checked = True
         Dialogos.Responder()
@@ -155,26 +184,8 @@ Public Class EditorModuloTests
                      Assert.Equal("Ctrl+Z", q.FirstChild.Attributes("resp4").Value)
                      Assert.Equal("1-2-4", q.FirstChild.Attributes("correctas").Value)
                      Assert.Equal("Paint", Pregunta("2").FirstChild.Attributes("resp4").Value)
-                     ' All four answers, then none.
-                     For Each marcadas As Boolean In {True, False}
-                         For Each c As CheckBox In {Editor.chk1, Editor.chk2, Editor.chk3, Editor.chk4}
-                             c.Checked = marcadas
-                         Next
-                         Editor.btn_guardarcambios.PerformClick()
-                         Assert.Equal(If(marcadas, "1-2-3-4", ""), Pregunta("1").FirstChild.Attributes("correctas").Value)
-                     Next
-                     ' A question without correctas can be neither shown nor saved; the others still save.
-                     d = Xml()
-                     d.SelectSingleNode("//question[@id='2']/camino").Attributes.RemoveNamedItem("correctas")
-                     d.Save(Editor.archivoXML)
-                     Dialogos.Responder()
-                     For Each guardar As Boolean In {False, True}
-                         Editor.cbo_id.SelectedItem = "2"
-                         If guardar Then Editor.btn_guardarcambios.PerformClick()
-                         Editor.cbo_id.SelectedItem = "1"
-                         Editor.btn_guardarcambios.PerformClick()
-                     Next
-                     Assert.Equal({False, True, False, False, True}, Dialogos.Mensajes.Select(Function(m) m = "Guardado correctamente"))
+                     TodasYNinguna({Editor.chk1, Editor.chk2, Editor.chk3, Editor.chk4}, Editor.btn_guardarcambios, "1")
+                     UnaRotaNoImpideGuardarOtra("correctas", Editor.cbo_id, Editor.btn_guardarcambios, "2", "1")
                  End Sub)
     End Sub
 
