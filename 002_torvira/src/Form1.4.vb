@@ -116,8 +116,8 @@ Partial Public Class Form1
                 Next
 
                 cbo_id.Focus()
-                ' With no type C question the list is empty, so this assignment throws and the Catch reports it, instead of the "Ninguna
-                ' pregunta" notice the other types show.
+                ' With no type C question the list is empty, so this assignment throws and the
+                ' Catch reports it, instead of the "Ninguna pregunta" notice the other types show.
                 cbo_id.SelectedIndex = 0
 
             ElseIf txt_ruta.Text <> "" And opt_b.Checked Then
