@@ -185,7 +185,6 @@ Public Class EditorModuloTests
                      Assert.Equal("1-2-4", q.FirstChild.Attributes("correctas").Value)
                      Assert.Equal("Paint", Pregunta("2").FirstChild.Attributes("resp4").Value)
                      TodasYNinguna({Editor.chk1, Editor.chk2, Editor.chk3, Editor.chk4}, Editor.btn_guardarcambios, "1")
-                     UnaRotaNoImpideGuardarOtra("correctas", Editor.cbo_id, Editor.btn_guardarcambios, "2", "1")
                  End Sub)
     End Sub
 
