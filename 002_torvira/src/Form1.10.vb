@@ -1,4 +1,3 @@
-Imports torvira.ZipSuport
 Imports System.IO
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
