@@ -11,7 +11,7 @@ Public Class Form_opciones
     Private FuncCls As New CommonFunctionsCls
     Private claveEscrita As String = ""
 
-    Public Function proxyg() As Boolean
+    Public Function ProbarConexion() As Boolean
         Try
             ' Without "Navego a través de proxy" the test goes the system's way, as the downloads do.
             If chk_proxy.Checked = False Then
@@ -94,7 +94,7 @@ Public Class Form_opciones
 
     Private Sub Button1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         'Aukeran dauden guztiekin probatu. Konextatzen bada internetera. Berdin zer
-        If proxyg() Then
+        If ProbarConexion() Then
             MsgBox("Conexión correcta")
         Else
             MsgBox("No se detecta conexión a internet")

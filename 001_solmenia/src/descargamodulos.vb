@@ -11,7 +11,7 @@ Public Class descargamodulos
     Dim client As New WebClient
 
     Dim FuncCls As New CommonFunctionsCls
-    Dim proxy2, user, pass, port, domain As String
+    Dim host, user, pass, port, domain As String
 
 
     Private Sub descargamodulos_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -109,12 +109,10 @@ Public Class descargamodulos
 
 
         ' The folder is created first, so its subfolders can be listed on the first run too.
-        Dim carpeta = System.Windows.Forms.Application.StartupPath + "\modulos"
-        If Not System.IO.Directory.Exists(carpeta) Then
-            My.Computer.FileSystem.CreateDirectory(carpeta)
-        End If
-
         Dim Directorio As String = System.Windows.Forms.Application.StartupPath + "\modulos"
+        If Not System.IO.Directory.Exists(Directorio) Then
+            My.Computer.FileSystem.CreateDirectory(Directorio)
+        End If
 
         Try
             For Each directorios As String In My.Computer.FileSystem.GetDirectories(Directorio, FileIO.SearchOption.SearchAllSubDirectories, "*.*")
@@ -168,7 +166,7 @@ Public Class descargamodulos
             For Each ficheros As String In My.Computer.FileSystem.GetFiles(Directorio, FileIO.SearchOption.SearchTopLevelOnly, "*.*")
                 Dim info As New System.IO.FileInfo(ficheros)
 
-                ListView1.Items.Add(New ListViewItem(New String() {Extraer(ficheros, "\"), ObtenerMD5(ficheros), Math.Round(info.Length / 1048576, 2).ToString + " MB", info.Extension.ToString}))
+                ListView1.Items.Add(New ListViewItem(New String() {Extraer(ficheros, "\"), ObtenerMD5(ficheros), Math.Round(info.Length / 1048576, 2).ToString + " MB", info.Extension}))
 
             Next
 
@@ -218,9 +216,9 @@ Public Class descargamodulos
 
     End Sub
 
-    Function proxyh() As Boolean
+    Function ProbarProxy() As Boolean
         Try
-            proxy = New WebProxy(proxy2 & ":" & port)
+            proxy = New WebProxy(host & ":" & port)
 
             proxy.UseDefaultCredentials = True
             proxy.Credentials = CredentialCache.DefaultCredentials
@@ -255,13 +253,13 @@ Public Class descargamodulos
                 End Using
 
                 xn = documento.DocumentElement.SelectSingleNode("/config/datos/programa")
-                proxy2 = FuncCls.DecryptPassword(xn.Attributes.GetNamedItem("proxy").Value)
+                host = FuncCls.DecryptPassword(xn.Attributes.GetNamedItem("proxy").Value)
                 user = FuncCls.DecryptPassword(xn.Attributes.GetNamedItem("usuario").Value)
                 pass = FuncCls.DecryptPassword(xn.Attributes.GetNamedItem("clave").Value)
                 port = FuncCls.DecryptPassword(xn.Attributes.GetNamedItem("puerto").Value)
                 domain = FuncCls.DecryptPassword(xn.Attributes.GetNamedItem("dominio").Value)
 
-                proxy = New WebProxy(proxy2 & ":" & port)
+                proxy = New WebProxy(host & ":" & port)
                 proxy.UseDefaultCredentials = False
                 proxy.Credentials = New NetworkCredential(user, pass, domain)
 
@@ -411,21 +409,21 @@ Public Class descargamodulos
 
         Try
 
-            Dim xmlfecha As String
+            Dim urlLista As String
 
             ListView2.Items.Clear()
-            xmlfecha = "HTTP://www.kappamodulos.example/it-txartela/itkappa/modulos/modulos.xml"
+            urlLista = "HTTP://www.kappamodulos.example/it-txartela/itkappa/modulos/modulos.xml"
             If proxyactive() = True Then
                 client.Proxy = proxy
-                client.DownloadFile(xmlfecha, System.Windows.Forms.Application.StartupPath & "\modulos.xml")
+                client.DownloadFile(urlLista, System.Windows.Forms.Application.StartupPath & "\modulos.xml")
             Else
-                My.Computer.Network.DownloadFile(xmlfecha, System.Windows.Forms.Application.StartupPath & "\modulos.xml", "", "", True, 100000, True)
+                My.Computer.Network.DownloadFile(urlLista, System.Windows.Forms.Application.StartupPath & "\modulos.xml", "", "", True, 100000, True)
             End If
 
 
             Dim documento As New XmlDocument
             Dim contenido As XmlNodeList
-            Dim pelicula As XmlNode
+            Dim modulo As XmlNode
             documento.XmlResolver = Nothing
             Using reader As New StreamReader(System.Windows.Forms.Application.StartupPath & "\modulos.xml", System.Text.Encoding.GetEncoding("UTF-8"))
                 documento.Load(reader)
@@ -435,8 +433,8 @@ Public Class descargamodulos
             contenido = documento.SelectNodes("/config/modulos/modulo")
 
 
-            For Each pelicula In contenido
-                ListView2.Items.Add(New ListViewItem(New String() {pelicula.Attributes.GetNamedItem("nombre").Value, pelicula.Attributes.GetNamedItem("hash").Value, pelicula.Attributes.GetNamedItem("autor").Value, pelicula.Attributes.GetNamedItem("mod").Value}))
+            For Each modulo In contenido
+                ListView2.Items.Add(New ListViewItem(New String() {modulo.Attributes.GetNamedItem("nombre").Value, modulo.Attributes.GetNamedItem("hash").Value, modulo.Attributes.GetNamedItem("autor").Value, modulo.Attributes.GetNamedItem("mod").Value}))
             Next
 
             My.Computer.FileSystem.DeleteFile(System.Windows.Forms.Application.StartupPath & "\modulos.xml")
