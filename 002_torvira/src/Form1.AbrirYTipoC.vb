@@ -29,19 +29,19 @@ Partial Public Class Form1
 
             If Not cbo_id.SelectedIndex = 5000 Then
 
-                Dim Docxml_sCo As New XmlDocument
+                Dim xmlDoc As New XmlDocument
                 Dim Preguntas As XmlNodeList
                 Dim RespuestasCorrectas As String
 
                 ' With no resolver, external DTDs and entities referenced by the quiz file are not
                 ' fetched.
-                Docxml_sCo.XmlResolver = Nothing
+                xmlDoc.XmlResolver = Nothing
                 ' The reader is closed as soon as the file is loaded, also when loading fails.
-                Using sr3 As StreamReader = New StreamReader(archivoXML, System.Text.Encoding.GetEncoding("UTF-8"))
-                    Docxml_sCo.Load(sr3)
+                Using lector As StreamReader = New StreamReader(archivoXML, System.Text.Encoding.GetEncoding("UTF-8"))
+                    xmlDoc.Load(lector)
                 End Using
 
-                Preguntas = Docxml_sCo.SelectNodes("/course/module/level/question")
+                Preguntas = xmlDoc.SelectNodes("/course/module/level/question")
                 For Each pregunta As XmlNode In Preguntas
                     ' Every question whose id matches is loaded in turn, so if ids repeat, the
                     ' last match in the document fills the form.
@@ -185,14 +185,12 @@ Partial Public Class Form1
             Dim docxml As New XmlDocument
             Dim Preguntas As XmlNodeList
             Dim xmlnewAttribute As XmlAttribute
-            Dim newSelelement As XmlNode
-            Dim newSelelement4 As XmlNode
 
             docxml.XmlResolver = Nothing
             ' The reader is closed as soon as the file is loaded, so Save can write to the same path
             ' and a failed edit leaves no file open.
-            Using sr3 As StreamReader = New StreamReader(archivoXML, System.Text.Encoding.GetEncoding("UTF-8"))
-                docxml.Load(sr3)
+            Using lector As StreamReader = New StreamReader(archivoXML, System.Text.Encoding.GetEncoding("UTF-8"))
+                docxml.Load(lector)
             End Using
 
             Preguntas = docxml.SelectNodes("/course/module/level/question")
@@ -211,11 +209,10 @@ Partial Public Class Form1
 
                         ' The new attribute goes on the question being edited, whatever its
                         ' position in the document.
-                        newSelelement = pregunta
                         ' CreateAttribute gives an attribute with no value, so the value is set
                         ' after it is appended.
                         xmlnewAttribute = docxml.CreateAttribute("resp3")
-                        newSelelement.LastChild.Attributes.Append(xmlnewAttribute)
+                        pregunta.LastChild.Attributes.Append(xmlnewAttribute)
                         pregunta.LastChild.Attributes.GetNamedItem("resp3").Value = txt_resp3.Text
                         cbo_id.Update()
                     Else
@@ -231,9 +228,8 @@ Partial Public Class Form1
                     'resp4
                     If Not pregunta.LastChild.OuterXml.Contains("resp4") And Not txt_resp4.Text = "" Then
 
-                        newSelelement4 = pregunta
                         xmlnewAttribute = docxml.CreateAttribute("resp4")
-                        newSelelement4.LastChild.Attributes.Append(xmlnewAttribute)
+                        pregunta.LastChild.Attributes.Append(xmlnewAttribute)
                         pregunta.LastChild.Attributes.GetNamedItem("resp4").Value = txt_resp4.Text
                         cbo_id.Update()
                     Else
@@ -341,8 +337,8 @@ Partial Public Class Form1
             Return
         ElseIf resp_modex = DialogResult.OK Then
             'copiamos el modulo
-            Dim fiom1 As New IO.FileInfo(OFD1.FileName)
-            Dim fiom2 As New IO.FileInfo(direct & fiom1.Name)
+            Dim archivoModulo As New IO.FileInfo(OFD1.FileName)
+            Dim copiaModulo As New IO.FileInfo(direct & archivoModulo.Name)
             Dim carpetaDirect As String
 
             carpetaDirect = My.Computer.FileSystem.GetParentPath(OFD1.FileName)
@@ -351,27 +347,27 @@ Partial Public Class Form1
             ' copied onto itself. Otherwise an existing zip of the same name is overwritten.
             If Not carpetaDirect = IO.Path.Combine(Application.StartupPath, "editar") Then
 
-                My.Computer.FileSystem.CopyFile(OFD1.FileName, direct & fiom1.Name, True)
+                My.Computer.FileSystem.CopyFile(OFD1.FileName, direct & archivoModulo.Name, True)
 
             End If
 
             'descomprimimos
 
-            If Not Directory.Exists(direct & Microsoft.VisualBasic.Left(fiom1.Name, Len(fiom1.Name) - 4)) Then
+            If Not Directory.Exists(direct & Microsoft.VisualBasic.Left(archivoModulo.Name, Len(archivoModulo.Name) - 4)) Then
 
                 ' The zip is read from the copy inside editar, not from where the user picked it.
-                Using zip As ZipFile = ZipFile.Read(fiom2.FullName)
-                    Dim carpetaDestino As String = direct & Microsoft.VisualBasic.Left(fiom1.Name, Len(fiom1.Name) - 4)
-                    For Each e3 As ZipEntry In zip
+                Using zip As ZipFile = ZipFile.Read(copiaModulo.FullName)
+                    Dim carpetaDestino As String = direct & Microsoft.VisualBasic.Left(archivoModulo.Name, Len(archivoModulo.Name) - 4)
+                    For Each entrada As ZipEntry In zip
                         ' Entries whose path leads outside the module folder are skipped without a
                         ' message, and the other entries are still extracted.
-                        If EntradaDentroDe(carpetaDestino, e3.FileName) Then
-                            e3.Extract(carpetaDestino, ExtractExistingFileAction.OverwriteSilently)
+                        If EntradaDentroDe(carpetaDestino, entrada.FileName) Then
+                            entrada.Extract(carpetaDestino, ExtractExistingFileAction.OverwriteSilently)
                         End If
                     Next
                 End Using
             Else
-                MsgBox("Ya existe la carpeta editar\" & Microsoft.VisualBasic.Left(fiom1.Name, Len(fiom1.Name) - 4) & " - Se editará desde ella.", MsgBoxStyle.Information, "Aviso")
+                MsgBox("Ya existe la carpeta editar\" & Microsoft.VisualBasic.Left(archivoModulo.Name, Len(archivoModulo.Name) - 4) & " - Se editará desde ella.", MsgBoxStyle.Information, "Aviso")
                 txt_ruta.Text = ""
             End If
 
@@ -382,7 +378,7 @@ Partial Public Class Form1
             Dim dirXMLproj As String
             ' A compatible module must contain a "project" subfolder directly under the working
             ' folder.
-            dirXMLproj = direct & Microsoft.VisualBasic.Left(fiom1.Name, Len(fiom1.Name) - 4) & "\project\"
+            dirXMLproj = direct & Microsoft.VisualBasic.Left(archivoModulo.Name, Len(archivoModulo.Name) - 4) & "\project\"
             If Not Directory.Exists(dirXMLproj) Then
                 MsgBox("El archivo que intentas abrir no es un módulo compatible.", MsgBoxStyle.Information, "Aviso")
                 Exit Sub

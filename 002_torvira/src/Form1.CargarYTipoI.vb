@@ -96,7 +96,6 @@ Partial Public Class Form1
                 ' type and id attributes. If one is missing, GetNamedItem returns Nothing and the
                 ' loop stops in the Catch.
                 Dim xmlNodeList1 As XmlNodeList = xmlDoc1.SelectNodes("/course/module/level/question")
-                Dim total_nodes1 As Integer = xmlNodeList1.Count
                 ' Step is an Integer, so 100 / Count + 1 is rounded. With 7 questions, 100 / 7 =
                 ' 14.29, plus 1 gives 15. The divisor counts questions of every type, but
                 ' PerformStep runs only for those of type C. With no question at all the division
@@ -132,7 +131,6 @@ Partial Public Class Form1
                     xmlDoc2.Load(reader2)
                 End Using
                 Dim xmlNodeList2 As XmlNodeList = xmlDoc2.SelectNodes("/course/module/level/question")
-                Dim total_nodes2 As Integer = xmlNodeList2.Count
                 ts_pbar.Step = 100 / xmlNodeList2.Count + 1
                 contador = 0
 
@@ -368,9 +366,8 @@ Partial Public Class Form1
                     xmlNode.LastChild.Attributes.GetNamedItem("resp2").Value = txt_resp2I.Text
 
                     If Not (xmlNode.LastChild.OuterXml.Contains("resp3")) And (txt_resp3I.Text <> "") Then
-                        Dim xmlNodo As XmlNode = xmlNode
                         Dim attr As XmlAttribute = xmlDoc.CreateAttribute("resp3")
-                        xmlNodo.LastChild.Attributes.Append(attr)
+                        xmlNode.LastChild.Attributes.Append(attr)
 
                         xmlNode.LastChild.Attributes.GetNamedItem("resp3").Value = txt_resp3I.Text
                         cbo_idI.Update()
@@ -381,9 +378,8 @@ Partial Public Class Form1
                     End If
 
                     If Not (xmlNode.LastChild.OuterXml.Contains("resp4")) And (txt_resp4I.Text <> "") Then
-                        Dim xmlNodo As XmlNode = xmlNode
                         Dim attr As XmlAttribute = xmlDoc.CreateAttribute("resp4")
-                        xmlNodo.LastChild.Attributes.Append(attr)
+                        xmlNode.LastChild.Attributes.Append(attr)
 
                         xmlNode.LastChild.Attributes.GetNamedItem("resp4").Value = txt_resp4I.Text
                         cbo_idI.Update()

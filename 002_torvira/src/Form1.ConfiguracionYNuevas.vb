@@ -7,33 +7,31 @@ Partial Public Class Form1
 
     Private Sub btn_guardar_mod_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_guardar_mod.Click
         Try
-            Dim xmlUsuarios As XmlDocument = New XmlDocument
-            Dim ipNode As XmlNode
-            Dim nl As XmlNodeList
+            Dim xmlConfig As XmlDocument = New XmlDocument
+            Dim nodoConfig As XmlNode
             Dim atr As XmlAttribute
             ' The reader is closed as soon as the file is loaded, so Save can write to the same path
             ' and a failed edit leaves no file open.
             Using sr As StreamReader = New StreamReader(lbl_config_mod.Text, Encoding.GetEncoding("UTF-8"))
-                xmlUsuarios.Load(sr)
+                xmlConfig.Load(sr)
             End Using
 
-            nl = xmlUsuarios.SelectNodes("/configuracion")
-            ' The absolute path only matches a root element named configuracion; otherwise ipNode
-            ' is Nothing and the next line throws into the Catch.
-            ipNode = xmlUsuarios.DocumentElement.SelectSingleNode("/configuracion")
-            ipNode.Attributes.GetNamedItem("NModulo").Value = txt_nombre_mod.Text
+            ' The absolute path only matches a root element named configuracion; otherwise
+            ' nodoConfig is Nothing and the next line throws into the Catch.
+            nodoConfig = xmlConfig.DocumentElement.SelectSingleNode("/configuracion")
+            nodoConfig.Attributes.GetNamedItem("NModulo").Value = txt_nombre_mod.Text
 
-            If ipNode.Attributes.GetNamedItem("Autor") IsNot Nothing Then
-                ipNode.Attributes.GetNamedItem("Autor").Value = txt_autor_mod.Text
+            If nodoConfig.Attributes.GetNamedItem("Autor") IsNot Nothing Then
+                nodoConfig.Attributes.GetNamedItem("Autor").Value = txt_autor_mod.Text
             Else
-                atr = xmlUsuarios.CreateAttribute("Autor")
+                atr = xmlConfig.CreateAttribute("Autor")
                 ' Places Autor directly after NModulo, so the saved attribute order is NModulo,
                 ' Autor.
-                ipNode.Attributes.InsertAfter(atr, ipNode.Attributes.GetNamedItem("NModulo"))
-                ipNode.Attributes.GetNamedItem("Autor").Value = txt_autor_mod.Text
+                nodoConfig.Attributes.InsertAfter(atr, nodoConfig.Attributes.GetNamedItem("NModulo"))
+                nodoConfig.Attributes.GetNamedItem("Autor").Value = txt_autor_mod.Text
             End If
 
-            xmlUsuarios.Save(lbl_config_mod.Text)
+            xmlConfig.Save(lbl_config_mod.Text)
             MsgBox("Guardado correctamente", MsgBoxStyle.Information, "Info")
             ' Packing is enabled only after the settings file has been saved without error.
             ToolStripButton1_pack.Enabled = True
@@ -64,13 +62,13 @@ Partial Public Class Form1
 
     Private Sub btn_nuevo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_nuevo.Click
         Try
-            Dim xmlUsuarios As New XmlDocument
+            Dim xmlDoc As New XmlDocument
             Using sr As StreamReader = New StreamReader(archivoXML, Encoding.GetEncoding("UTF-8"))
-                xmlUsuarios.Load(sr)
+                xmlDoc.Load(sr)
             End Using
 
             Dim nl As XmlNodeList
-            nl = xmlUsuarios.SelectNodes("/course/module/level/question")
+            nl = xmlDoc.SelectNodes("/course/module/level/question")
             ' The count covers questions in every level, and the new id is count plus one: 5
             ' questions give id 6. The camino child gets the same id.
             Dim nid As Integer = nl.Count
@@ -78,15 +76,15 @@ Partial Public Class Form1
             Dim strOuterXml As String = "<question id='" & nid + 1 & "' nivel='0' Text='pregunta' type='C' Image1='Imagenes/xx.gif'>" & lineas
             strOuterXml += "        <camino id='" & nid + 1 & "' resp1='1' resp2='2' resp3='3' resp4='4' correctas='1-2-3-4' />" & lineas
             strOuterXml += "      </question>"
-            Dim dfrag As XmlDocumentFragment = xmlUsuarios.CreateDocumentFragment
+            Dim dfrag As XmlDocumentFragment = xmlDoc.CreateDocumentFragment
             ' The markup is parsed here, so it must be well-formed XML, otherwise an XmlException
             ' goes to the Catch.
             dfrag.InnerXml = strOuterXml
             Dim grupo As XmlNode
             ' This returns the first level only, so new questions always go there.
-            grupo = xmlUsuarios.DocumentElement.SelectSingleNode("/course/module/level")
+            grupo = xmlDoc.DocumentElement.SelectSingleNode("/course/module/level")
             grupo.AppendChild(dfrag)
-            xmlUsuarios.Save(archivoXML)
+            xmlDoc.Save(archivoXML)
 
             Button2.PerformClick()
             ' On an empty list, Count - 1 is -1, which leaves nothing selected.
@@ -99,13 +97,13 @@ Partial Public Class Form1
 
     Private Sub btn_nuevoI_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_nuevoI.Click
         Try
-            Dim xmlUsuarios As New XmlDocument
+            Dim xmlDoc As New XmlDocument
             Using sr As StreamReader = New StreamReader(archivoXML, Encoding.GetEncoding("UTF-8"))
-                xmlUsuarios.Load(sr)
+                xmlDoc.Load(sr)
             End Using
 
             Dim nl As XmlNodeList
-            nl = xmlUsuarios.SelectNodes("/course/module/level/question")
+            nl = xmlDoc.SelectNodes("/course/module/level/question")
             Dim nid As Integer = nl.Count
             Dim lineas As String = Environment.NewLine
             Dim img As String = Extraer(txt_ruta.Text, "\")
@@ -118,12 +116,12 @@ Partial Public Class Form1
             strOuterXml += "        <camino id='" & nid + 1 & "' resp1='1' resp2='2' resp3='3' resp4='4' correctas='1-2-3-4' />" & lineas
             strOuterXml += "      </question>"
 
-            Dim dfrag As XmlDocumentFragment = xmlUsuarios.CreateDocumentFragment
+            Dim dfrag As XmlDocumentFragment = xmlDoc.CreateDocumentFragment
             dfrag.InnerXml = strOuterXml
             Dim grupo As XmlNode
-            grupo = xmlUsuarios.DocumentElement.SelectSingleNode("/course/module/level")
+            grupo = xmlDoc.DocumentElement.SelectSingleNode("/course/module/level")
             grupo.AppendChild(dfrag)
-            xmlUsuarios.Save(archivoXML)
+            xmlDoc.Save(archivoXML)
             Button2.PerformClick()
             cbo_idI.SelectedIndex = cbo_idI.Items.Count - 1
 

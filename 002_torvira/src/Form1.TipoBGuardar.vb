@@ -69,21 +69,22 @@ Partial Public Class Form1
                         ' newly picked file. Stored paths are built below with "/" relative to the
                         ' quiz folder, so an image already saved is not copied again.
                         If IO.Path.IsPathRooted(lbl_Img1.Text) Then
-                            Dim r_i_n_I As String
+                            Dim archivo_viejo As String
                             ' Paths are built from the course file's folder plus
                             ' ruta_imagenI_vieja, not from this question. Example: txt_ruta =
                             ' C:\curso\curso.xml and ruta_imagenI_vieja = img\p1\a.png give
-                            ' r_i_n_I = C:\curso\img\p1\a.png. The next step then gives r_i_n_d =
-                            ' C:\curso\img\p1\ followed by the name Extraer takes from the picked
-                            ' path. New images from every slot go into that one folder.
-                            r_i_n_I = My.Computer.FileSystem.GetParentPath(txt_ruta.Text) & "\" & ruta_imagenI_vieja
-                            Dim r_i_n_d As String
-                            r_i_n_d = My.Computer.FileSystem.GetParentPath(r_i_n_I) & "\" & Extraer(lbl_Img1.Text, "\")
+                            ' archivo_viejo = C:\curso\img\p1\a.png. The next step then gives
+                            ' archivo_actual = C:\curso\img\p1\ followed by the name Extraer takes
+                            ' from the picked path. New images from every slot go into that one
+                            ' folder.
+                            archivo_viejo = My.Computer.FileSystem.GetParentPath(txt_ruta.Text) & "\" & ruta_imagenI_vieja
+                            Dim archivo_actual As String
+                            archivo_actual = My.Computer.FileSystem.GetParentPath(archivo_viejo) & "\" & Extraer(lbl_Img1.Text, "\")
                             ' Overwrite is on, so a file with the same name already in that folder
                             ' is replaced without warning. The copy happens before the XML is
                             ' saved. If a later step throws, the file stays copied while the XML
                             ' keeps its old contents.
-                            File.Copy(lbl_Img1.Text, r_i_n_d, True)
+                            File.Copy(lbl_Img1.Text, archivo_actual, True)
                             Dim ruta_imag As String
                             ' The stored path is relative and uses "/" separators. In the example
                             ' above, img\p1 becomes img/p1, and the stored value is img/p1/
@@ -175,11 +176,11 @@ Partial Public Class Form1
                         End If
 
                         If IO.Path.IsPathRooted(lbl_Img2.Text) Then
-                            Dim r_i_n_I As String
-                            r_i_n_I = My.Computer.FileSystem.GetParentPath(txt_ruta.Text) & "\" & ruta_imagenI_vieja
-                            Dim r_i_n_d As String
-                            r_i_n_d = My.Computer.FileSystem.GetParentPath(r_i_n_I) & "\" & Extraer(lbl_Img2.Text, "\")
-                            File.Copy(lbl_Img2.Text, r_i_n_d, True)
+                            Dim archivo_viejo As String
+                            archivo_viejo = My.Computer.FileSystem.GetParentPath(txt_ruta.Text) & "\" & ruta_imagenI_vieja
+                            Dim archivo_actual As String
+                            archivo_actual = My.Computer.FileSystem.GetParentPath(archivo_viejo) & "\" & Extraer(lbl_Img2.Text, "\")
+                            File.Copy(lbl_Img2.Text, archivo_actual, True)
                             Dim ruta_imag As String
                             ruta_imag = My.Computer.FileSystem.GetParentPath(ruta_imagenI_vieja)
                             ruta_imag = ruta_imag.Replace("\", "/")
@@ -246,11 +247,11 @@ Partial Public Class Form1
                             nodo_resp.ChildNodes.Item(2).Attributes.GetNamedItem("cyg").Value = lbl_cygImg3.Text
                         End If
                         If IO.Path.IsPathRooted(lbl_Img3.Text) Then
-                            Dim r_i_n_I As String
-                            r_i_n_I = My.Computer.FileSystem.GetParentPath(txt_ruta.Text) & "\" & ruta_imagenI_vieja
-                            Dim r_i_n_d As String
-                            r_i_n_d = My.Computer.FileSystem.GetParentPath(r_i_n_I) & "\" & Extraer(lbl_Img3.Text, "\")
-                            File.Copy(lbl_Img3.Text, r_i_n_d, True)
+                            Dim archivo_viejo As String
+                            archivo_viejo = My.Computer.FileSystem.GetParentPath(txt_ruta.Text) & "\" & ruta_imagenI_vieja
+                            Dim archivo_actual As String
+                            archivo_actual = My.Computer.FileSystem.GetParentPath(archivo_viejo) & "\" & Extraer(lbl_Img3.Text, "\")
+                            File.Copy(lbl_Img3.Text, archivo_actual, True)
                             Dim ruta_imag As String
                             ruta_imag = My.Computer.FileSystem.GetParentPath(ruta_imagenI_vieja)
                             ruta_imag = ruta_imag.Replace("\", "/")
@@ -314,11 +315,11 @@ Partial Public Class Form1
                             nodo_resp.ChildNodes.Item(3).Attributes.GetNamedItem("cyg").Value = lbl_cygImg4.Text
                         End If
                         If IO.Path.IsPathRooted(lbl_Img4.Text) Then
-                            Dim r_i_n_I As String
-                            r_i_n_I = My.Computer.FileSystem.GetParentPath(txt_ruta.Text) & "\" & ruta_imagenI_vieja
-                            Dim r_i_n_d As String
-                            r_i_n_d = My.Computer.FileSystem.GetParentPath(r_i_n_I) & "\" & Extraer(lbl_Img4.Text, "\")
-                            File.Copy(lbl_Img4.Text, r_i_n_d, True)
+                            Dim archivo_viejo As String
+                            archivo_viejo = My.Computer.FileSystem.GetParentPath(txt_ruta.Text) & "\" & ruta_imagenI_vieja
+                            Dim archivo_actual As String
+                            archivo_actual = My.Computer.FileSystem.GetParentPath(archivo_viejo) & "\" & Extraer(lbl_Img4.Text, "\")
+                            File.Copy(lbl_Img4.Text, archivo_actual, True)
                             Dim ruta_imag As String
                             ruta_imag = My.Computer.FileSystem.GetParentPath(ruta_imagenI_vieja)
                             ruta_imag = ruta_imag.Replace("\", "/")
@@ -382,11 +383,11 @@ Partial Public Class Form1
                             nodo_resp.ChildNodes.Item(4).Attributes.GetNamedItem("cyg").Value = lbl_cygImg5.Text
                         End If
                         If IO.Path.IsPathRooted(lbl_Img5.Text) Then
-                            Dim r_i_n_I As String
-                            r_i_n_I = My.Computer.FileSystem.GetParentPath(txt_ruta.Text) & "\" & ruta_imagenI_vieja
-                            Dim r_i_n_d As String
-                            r_i_n_d = My.Computer.FileSystem.GetParentPath(r_i_n_I) & "\" & Extraer(lbl_Img5.Text, "\")
-                            File.Copy(lbl_Img5.Text, r_i_n_d, True)
+                            Dim archivo_viejo As String
+                            archivo_viejo = My.Computer.FileSystem.GetParentPath(txt_ruta.Text) & "\" & ruta_imagenI_vieja
+                            Dim archivo_actual As String
+                            archivo_actual = My.Computer.FileSystem.GetParentPath(archivo_viejo) & "\" & Extraer(lbl_Img5.Text, "\")
+                            File.Copy(lbl_Img5.Text, archivo_actual, True)
                             Dim ruta_imag As String
                             ruta_imag = My.Computer.FileSystem.GetParentPath(ruta_imagenI_vieja)
                             ruta_imag = ruta_imag.Replace("\", "/")
@@ -450,11 +451,11 @@ Partial Public Class Form1
                             nodo_resp.ChildNodes.Item(5).Attributes.GetNamedItem("cyg").Value = lbl_cygImg6.Text
                         End If
                         If IO.Path.IsPathRooted(lbl_Img6.Text) Then
-                            Dim r_i_n_I As String
-                            r_i_n_I = My.Computer.FileSystem.GetParentPath(txt_ruta.Text) & "\" & ruta_imagenI_vieja
-                            Dim r_i_n_d As String
-                            r_i_n_d = My.Computer.FileSystem.GetParentPath(r_i_n_I) & "\" & Extraer(lbl_Img6.Text, "\")
-                            File.Copy(lbl_Img6.Text, r_i_n_d, True)
+                            Dim archivo_viejo As String
+                            archivo_viejo = My.Computer.FileSystem.GetParentPath(txt_ruta.Text) & "\" & ruta_imagenI_vieja
+                            Dim archivo_actual As String
+                            archivo_actual = My.Computer.FileSystem.GetParentPath(archivo_viejo) & "\" & Extraer(lbl_Img6.Text, "\")
+                            File.Copy(lbl_Img6.Text, archivo_actual, True)
                             Dim ruta_imag As String
                             ruta_imag = My.Computer.FileSystem.GetParentPath(ruta_imagenI_vieja)
                             ruta_imag = ruta_imag.Replace("\", "/")
@@ -518,11 +519,11 @@ Partial Public Class Form1
                             nodo_resp.ChildNodes.Item(6).Attributes.GetNamedItem("cyg").Value = lbl_cygImg7.Text
                         End If
                         If IO.Path.IsPathRooted(lbl_Img7.Text) Then
-                            Dim r_i_n_I As String
-                            r_i_n_I = My.Computer.FileSystem.GetParentPath(txt_ruta.Text) & "\" & ruta_imagenI_vieja
-                            Dim r_i_n_d As String
-                            r_i_n_d = My.Computer.FileSystem.GetParentPath(r_i_n_I) & "\" & Extraer(lbl_Img7.Text, "\")
-                            File.Copy(lbl_Img7.Text, r_i_n_d, True)
+                            Dim archivo_viejo As String
+                            archivo_viejo = My.Computer.FileSystem.GetParentPath(txt_ruta.Text) & "\" & ruta_imagenI_vieja
+                            Dim archivo_actual As String
+                            archivo_actual = My.Computer.FileSystem.GetParentPath(archivo_viejo) & "\" & Extraer(lbl_Img7.Text, "\")
+                            File.Copy(lbl_Img7.Text, archivo_actual, True)
                             Dim ruta_imag As String
                             ruta_imag = My.Computer.FileSystem.GetParentPath(ruta_imagenI_vieja)
                             ruta_imag = ruta_imag.Replace("\", "/")
@@ -586,11 +587,11 @@ Partial Public Class Form1
                             nodo_resp.ChildNodes.Item(7).Attributes.GetNamedItem("cyg").Value = lbl_cygImg8.Text
                         End If
                         If IO.Path.IsPathRooted(lbl_Img8.Text) Then
-                            Dim r_i_n_I As String
-                            r_i_n_I = My.Computer.FileSystem.GetParentPath(txt_ruta.Text) & "\" & ruta_imagenI_vieja
-                            Dim r_i_n_d As String
-                            r_i_n_d = My.Computer.FileSystem.GetParentPath(r_i_n_I) & "\" & Extraer(lbl_Img8.Text, "\")
-                            File.Copy(lbl_Img8.Text, r_i_n_d, True)
+                            Dim archivo_viejo As String
+                            archivo_viejo = My.Computer.FileSystem.GetParentPath(txt_ruta.Text) & "\" & ruta_imagenI_vieja
+                            Dim archivo_actual As String
+                            archivo_actual = My.Computer.FileSystem.GetParentPath(archivo_viejo) & "\" & Extraer(lbl_Img8.Text, "\")
+                            File.Copy(lbl_Img8.Text, archivo_actual, True)
                             Dim ruta_imag As String
                             ruta_imag = My.Computer.FileSystem.GetParentPath(ruta_imagenI_vieja)
                             ruta_imag = ruta_imag.Replace("\", "/")
@@ -654,11 +655,11 @@ Partial Public Class Form1
                             nodo_resp.ChildNodes.Item(8).Attributes.GetNamedItem("cyg").Value = lbl_cygImg9.Text
                         End If
                         If IO.Path.IsPathRooted(lbl_Img9.Text) Then
-                            Dim r_i_n_I As String
-                            r_i_n_I = My.Computer.FileSystem.GetParentPath(txt_ruta.Text) & "\" & ruta_imagenI_vieja
-                            Dim r_i_n_d As String
-                            r_i_n_d = My.Computer.FileSystem.GetParentPath(r_i_n_I) & "\" & Extraer(lbl_Img9.Text, "\")
-                            File.Copy(lbl_Img9.Text, r_i_n_d, True)
+                            Dim archivo_viejo As String
+                            archivo_viejo = My.Computer.FileSystem.GetParentPath(txt_ruta.Text) & "\" & ruta_imagenI_vieja
+                            Dim archivo_actual As String
+                            archivo_actual = My.Computer.FileSystem.GetParentPath(archivo_viejo) & "\" & Extraer(lbl_Img9.Text, "\")
+                            File.Copy(lbl_Img9.Text, archivo_actual, True)
                             Dim ruta_imag As String
                             ruta_imag = My.Computer.FileSystem.GetParentPath(ruta_imagenI_vieja)
                             ruta_imag = ruta_imag.Replace("\", "/")
@@ -723,11 +724,11 @@ Partial Public Class Form1
                             nodo_resp.ChildNodes.Item(9).Attributes.GetNamedItem("cyg").Value = lbl_cygImg10.Text
                         End If
                         If IO.Path.IsPathRooted(lbl_Img10.Text) Then
-                            Dim r_i_n_I As String
-                            r_i_n_I = My.Computer.FileSystem.GetParentPath(txt_ruta.Text) & "\" & ruta_imagenI_vieja
-                            Dim r_i_n_d As String
-                            r_i_n_d = My.Computer.FileSystem.GetParentPath(r_i_n_I) & "\" & Extraer(lbl_Img10.Text, "\")
-                            File.Copy(lbl_Img10.Text, r_i_n_d, True)
+                            Dim archivo_viejo As String
+                            archivo_viejo = My.Computer.FileSystem.GetParentPath(txt_ruta.Text) & "\" & ruta_imagenI_vieja
+                            Dim archivo_actual As String
+                            archivo_actual = My.Computer.FileSystem.GetParentPath(archivo_viejo) & "\" & Extraer(lbl_Img10.Text, "\")
+                            File.Copy(lbl_Img10.Text, archivo_actual, True)
                             Dim ruta_imag As String
                             ruta_imag = My.Computer.FileSystem.GetParentPath(ruta_imagenI_vieja)
                             ruta_imag = ruta_imag.Replace("\", "/")
@@ -794,11 +795,11 @@ Partial Public Class Form1
                             nodo_resp.ChildNodes.Item(10).Attributes.GetNamedItem("cyg").Value = lbl_cygImg11.Text
                         End If
                         If IO.Path.IsPathRooted(lbl_Img11.Text) Then
-                            Dim r_i_n_I As String
-                            r_i_n_I = My.Computer.FileSystem.GetParentPath(txt_ruta.Text) & "\" & ruta_imagenI_vieja
-                            Dim r_i_n_d As String
-                            r_i_n_d = My.Computer.FileSystem.GetParentPath(r_i_n_I) & "\" & Extraer(lbl_Img11.Text, "\")
-                            File.Copy(lbl_Img11.Text, r_i_n_d, True)
+                            Dim archivo_viejo As String
+                            archivo_viejo = My.Computer.FileSystem.GetParentPath(txt_ruta.Text) & "\" & ruta_imagenI_vieja
+                            Dim archivo_actual As String
+                            archivo_actual = My.Computer.FileSystem.GetParentPath(archivo_viejo) & "\" & Extraer(lbl_Img11.Text, "\")
+                            File.Copy(lbl_Img11.Text, archivo_actual, True)
                             Dim ruta_imag As String
                             ruta_imag = My.Computer.FileSystem.GetParentPath(ruta_imagenI_vieja)
                             ruta_imag = ruta_imag.Replace("\", "/")

@@ -7,7 +7,7 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
 
-#Region "PESTAÑA COMPLETAR, CREAR"
+#Region "PESTAÑA BLOQUE, MOSTRAR"
 
     ''' <summary>
     ''' Fills the edit tab for the question picked in cbo_tipoB. Each change rereads the whole
@@ -132,13 +132,7 @@ Partial Public Class Form1
                         lbl_Img10.Text = ""
                         lbl_Img11.Text = ""
 
-                        Dim iixy As Integer = 0
-
-                        Dim num_imagenes As Integer = 0
-
                         Dim salir As Boolean = False
-
-                        num_imagenes = x_nodo.ChildNodes.Count
 
                         'LEER LOS DATOS DE X_NODO
                         '-------------------------------------------------------------------------------------------------

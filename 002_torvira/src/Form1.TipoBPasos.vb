@@ -14,14 +14,14 @@ Partial Public Class Form1
    ''' the last path loaded, whichever tab it went to.
    ''' </summary>
    Private Sub btn_Sel_Img1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Sel_Img1.Click
-      Dim sfd As OpenFileDialog = New OpenFileDialog()
-      sfd.Filter = "Imágenes soportadas | *.jpg;*.jpeg;*.png"
+      Dim ofd As OpenFileDialog = New OpenFileDialog()
+      ofd.Filter = "Imágenes soportadas | *.jpg;*.jpeg;*.png"
       ' The dialog result is not checked. A cancelled dialog leaves FileNames empty, so nothing
       ' changes. Multiselect is off on this new dialog, so at most one file comes back.
-      sfd.ShowDialog()
-      If sfd.FileNames.Length > 0 Then
+      ofd.ShowDialog()
+      If ofd.FileNames.Length > 0 Then
          Dim sFile As String
-         For Each sFile In sfd.FileNames
+         For Each sFile In ofd.FileNames
             ' Tab indices 0 to 10 map to picImg1 to picImg11. Any other index ignores the chosen
             ' file.
             If TabControl2.SelectedIndex = 0 Then
@@ -85,7 +85,7 @@ Partial Public Class Form1
             End If
          Next
       End If
-      sfd.Dispose()
+      ofd.Dispose()
    End Sub
 
    ''' <summary>
@@ -109,21 +109,21 @@ Partial Public Class Form1
    ''' saved every time, even when no node in it changed.
    ''' </summary>
    Private Sub btn_borrarimgB_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_borrarimgB.Click
-      Dim xml111 As New XmlDocument
+      Dim xmlDoc As New XmlDocument
       ' With no resolver, external DTDs and entities referenced by the file are not fetched while
       ' loading.
-      xml111.XmlResolver = Nothing
-      Dim xnList11 As XmlNodeList
+      xmlDoc.XmlResolver = Nothing
+      Dim preguntas As XmlNodeList
       ' The text is decoded as UTF-8 unless a byte order mark says otherwise. The encoding named
       ' in the XML declaration is not used when loading from a reader.
       ' The reader is closed as soon as the file is loaded, also when loading fails.
-      Using file11 As New System.IO.StreamReader(txt_ruta.Text, System.Text.Encoding.GetEncoding("UTF-8"))
-         xml111.Load(file11)
+      Using lector As New System.IO.StreamReader(txt_ruta.Text, System.Text.Encoding.GetEncoding("UTF-8"))
+         xmlDoc.Load(lector)
       End Using
       ' The resets below run once per question node. With no question in the file, the on-screen
       ' step is not cleared either, but the file is still rewritten.
-      xnList11 = xml111.SelectNodes("/course/module/level/question")
-      For Each xn11 As XmlNode In xnList11
+      preguntas = xmlDoc.SelectNodes("/course/module/level/question")
+      For Each pregunta As XmlNode In preguntas
          ' Tab 0 only resets the form. No node of the course file is touched for the first step.
          If TabControl2.SelectedIndex = 0 Then
             ' A step can be cleared only while the next step has no picture. Pictures are
@@ -148,16 +148,16 @@ Partial Public Class Form1
                ' exactly k+1 child nodes is changed. Child k-1 loses its Imagen and is marked
                ' Ultimo "si". Child k loses Ultimo and gets the default corners. A question with
                ' any other child count is left as it is.
-               If xn11.Attributes.GetNamedItem("id").Value = cbo_tipoB.Text And xn11.ChildNodes.Count = 2 Then
-                  xn11.ChildNodes.Item(0).Attributes.GetNamedItem("Imagen").Value = ""
-                  xn11.ChildNodes.Item(0).Attributes.GetNamedItem("Ultimo").Value = "si"
-                  xn11.ChildNodes.Item(1).Attributes.GetNamedItem("Ultimo").Value = ""
+               If pregunta.Attributes.GetNamedItem("id").Value = cbo_tipoB.Text And pregunta.ChildNodes.Count = 2 Then
+                  pregunta.ChildNodes.Item(0).Attributes.GetNamedItem("Imagen").Value = ""
+                  pregunta.ChildNodes.Item(0).Attributes.GetNamedItem("Ultimo").Value = "si"
+                  pregunta.ChildNodes.Item(1).Attributes.GetNamedItem("Ultimo").Value = ""
                   ' These are the same defaults written to the labels above: a 27 by 22 box from
                   ' corner (5,8) to corner (32,30).
-                  xn11.ChildNodes.Item(1).Attributes.GetNamedItem("cxp").Value = "5"
-                  xn11.ChildNodes.Item(1).Attributes.GetNamedItem("cyp").Value = "8"
-                  xn11.ChildNodes.Item(1).Attributes.GetNamedItem("cxg").Value = "32"
-                  xn11.ChildNodes.Item(1).Attributes.GetNamedItem("cyg").Value = "30"
+                  pregunta.ChildNodes.Item(1).Attributes.GetNamedItem("cxp").Value = "5"
+                  pregunta.ChildNodes.Item(1).Attributes.GetNamedItem("cyp").Value = "8"
+                  pregunta.ChildNodes.Item(1).Attributes.GetNamedItem("cxg").Value = "32"
+                  pregunta.ChildNodes.Item(1).Attributes.GetNamedItem("cyg").Value = "30"
                End If
             End If
          ElseIf TabControl2.SelectedIndex = 2 Then
@@ -168,14 +168,14 @@ Partial Public Class Form1
                lbl_cygImg3.Text = "30"
                lbl_Img3.Text = ""
                picImg3.Image = Nothing
-               If xn11.Attributes.GetNamedItem("id").Value = cbo_tipoB.Text And xn11.ChildNodes.Count = 3 Then
-                  xn11.ChildNodes.Item(1).Attributes.GetNamedItem("Imagen").Value = ""
-                  xn11.ChildNodes.Item(1).Attributes.GetNamedItem("Ultimo").Value = "si"
-                  xn11.ChildNodes.Item(2).Attributes.GetNamedItem("Ultimo").Value = ""
-                  xn11.ChildNodes.Item(2).Attributes.GetNamedItem("cxp").Value = "5"
-                  xn11.ChildNodes.Item(2).Attributes.GetNamedItem("cyp").Value = "8"
-                  xn11.ChildNodes.Item(2).Attributes.GetNamedItem("cxg").Value = "32"
-                  xn11.ChildNodes.Item(2).Attributes.GetNamedItem("cyg").Value = "30"
+               If pregunta.Attributes.GetNamedItem("id").Value = cbo_tipoB.Text And pregunta.ChildNodes.Count = 3 Then
+                  pregunta.ChildNodes.Item(1).Attributes.GetNamedItem("Imagen").Value = ""
+                  pregunta.ChildNodes.Item(1).Attributes.GetNamedItem("Ultimo").Value = "si"
+                  pregunta.ChildNodes.Item(2).Attributes.GetNamedItem("Ultimo").Value = ""
+                  pregunta.ChildNodes.Item(2).Attributes.GetNamedItem("cxp").Value = "5"
+                  pregunta.ChildNodes.Item(2).Attributes.GetNamedItem("cyp").Value = "8"
+                  pregunta.ChildNodes.Item(2).Attributes.GetNamedItem("cxg").Value = "32"
+                  pregunta.ChildNodes.Item(2).Attributes.GetNamedItem("cyg").Value = "30"
                End If
             End If
          ElseIf TabControl2.SelectedIndex = 3 Then
@@ -186,14 +186,14 @@ Partial Public Class Form1
                lbl_cygImg4.Text = "30"
                lbl_Img4.Text = ""
                picImg4.Image = Nothing
-               If xn11.Attributes.GetNamedItem("id").Value = cbo_tipoB.Text And xn11.ChildNodes.Count = 4 Then
-                  xn11.ChildNodes.Item(2).Attributes.GetNamedItem("Imagen").Value = ""
-                  xn11.ChildNodes.Item(2).Attributes.GetNamedItem("Ultimo").Value = "si"
-                  xn11.ChildNodes.Item(3).Attributes.GetNamedItem("Ultimo").Value = ""
-                  xn11.ChildNodes.Item(3).Attributes.GetNamedItem("cxp").Value = "5"
-                  xn11.ChildNodes.Item(3).Attributes.GetNamedItem("cyp").Value = "8"
-                  xn11.ChildNodes.Item(3).Attributes.GetNamedItem("cxg").Value = "32"
-                  xn11.ChildNodes.Item(3).Attributes.GetNamedItem("cyg").Value = "30"
+               If pregunta.Attributes.GetNamedItem("id").Value = cbo_tipoB.Text And pregunta.ChildNodes.Count = 4 Then
+                  pregunta.ChildNodes.Item(2).Attributes.GetNamedItem("Imagen").Value = ""
+                  pregunta.ChildNodes.Item(2).Attributes.GetNamedItem("Ultimo").Value = "si"
+                  pregunta.ChildNodes.Item(3).Attributes.GetNamedItem("Ultimo").Value = ""
+                  pregunta.ChildNodes.Item(3).Attributes.GetNamedItem("cxp").Value = "5"
+                  pregunta.ChildNodes.Item(3).Attributes.GetNamedItem("cyp").Value = "8"
+                  pregunta.ChildNodes.Item(3).Attributes.GetNamedItem("cxg").Value = "32"
+                  pregunta.ChildNodes.Item(3).Attributes.GetNamedItem("cyg").Value = "30"
                End If
             End If
          ElseIf TabControl2.SelectedIndex = 4 Then
@@ -204,14 +204,14 @@ Partial Public Class Form1
                lbl_cygImg5.Text = "30"
                lbl_Img5.Text = ""
                picImg5.Image = Nothing
-               If xn11.Attributes.GetNamedItem("id").Value = cbo_tipoB.Text And xn11.ChildNodes.Count = 5 Then
-                  xn11.ChildNodes.Item(3).Attributes.GetNamedItem("Imagen").Value = ""
-                  xn11.ChildNodes.Item(3).Attributes.GetNamedItem("Ultimo").Value = "si"
-                  xn11.ChildNodes.Item(4).Attributes.GetNamedItem("Ultimo").Value = ""
-                  xn11.ChildNodes.Item(4).Attributes.GetNamedItem("cxp").Value = "5"
-                  xn11.ChildNodes.Item(4).Attributes.GetNamedItem("cyp").Value = "8"
-                  xn11.ChildNodes.Item(4).Attributes.GetNamedItem("cxg").Value = "32"
-                  xn11.ChildNodes.Item(4).Attributes.GetNamedItem("cyg").Value = "30"
+               If pregunta.Attributes.GetNamedItem("id").Value = cbo_tipoB.Text And pregunta.ChildNodes.Count = 5 Then
+                  pregunta.ChildNodes.Item(3).Attributes.GetNamedItem("Imagen").Value = ""
+                  pregunta.ChildNodes.Item(3).Attributes.GetNamedItem("Ultimo").Value = "si"
+                  pregunta.ChildNodes.Item(4).Attributes.GetNamedItem("Ultimo").Value = ""
+                  pregunta.ChildNodes.Item(4).Attributes.GetNamedItem("cxp").Value = "5"
+                  pregunta.ChildNodes.Item(4).Attributes.GetNamedItem("cyp").Value = "8"
+                  pregunta.ChildNodes.Item(4).Attributes.GetNamedItem("cxg").Value = "32"
+                  pregunta.ChildNodes.Item(4).Attributes.GetNamedItem("cyg").Value = "30"
                End If
             End If
          ElseIf TabControl2.SelectedIndex = 5 Then
@@ -222,14 +222,14 @@ Partial Public Class Form1
                lbl_cygImg6.Text = "30"
                lbl_Img6.Text = ""
                picImg6.Image = Nothing
-               If xn11.Attributes.GetNamedItem("id").Value = cbo_tipoB.Text And xn11.ChildNodes.Count = 6 Then
-                  xn11.ChildNodes.Item(4).Attributes.GetNamedItem("Imagen").Value = ""
-                  xn11.ChildNodes.Item(4).Attributes.GetNamedItem("Ultimo").Value = "si"
-                  xn11.ChildNodes.Item(5).Attributes.GetNamedItem("Ultimo").Value = ""
-                  xn11.ChildNodes.Item(5).Attributes.GetNamedItem("cxp").Value = "5"
-                  xn11.ChildNodes.Item(5).Attributes.GetNamedItem("cyp").Value = "8"
-                  xn11.ChildNodes.Item(5).Attributes.GetNamedItem("cxg").Value = "32"
-                  xn11.ChildNodes.Item(5).Attributes.GetNamedItem("cyg").Value = "30"
+               If pregunta.Attributes.GetNamedItem("id").Value = cbo_tipoB.Text And pregunta.ChildNodes.Count = 6 Then
+                  pregunta.ChildNodes.Item(4).Attributes.GetNamedItem("Imagen").Value = ""
+                  pregunta.ChildNodes.Item(4).Attributes.GetNamedItem("Ultimo").Value = "si"
+                  pregunta.ChildNodes.Item(5).Attributes.GetNamedItem("Ultimo").Value = ""
+                  pregunta.ChildNodes.Item(5).Attributes.GetNamedItem("cxp").Value = "5"
+                  pregunta.ChildNodes.Item(5).Attributes.GetNamedItem("cyp").Value = "8"
+                  pregunta.ChildNodes.Item(5).Attributes.GetNamedItem("cxg").Value = "32"
+                  pregunta.ChildNodes.Item(5).Attributes.GetNamedItem("cyg").Value = "30"
                End If
             End If
          ElseIf TabControl2.SelectedIndex = 6 Then
@@ -240,14 +240,14 @@ Partial Public Class Form1
                lbl_cygImg7.Text = "30"
                lbl_Img7.Text = ""
                picImg7.Image = Nothing
-               If xn11.Attributes.GetNamedItem("id").Value = cbo_tipoB.Text And xn11.ChildNodes.Count = 7 Then
-                  xn11.ChildNodes.Item(5).Attributes.GetNamedItem("Imagen").Value = ""
-                  xn11.ChildNodes.Item(5).Attributes.GetNamedItem("Ultimo").Value = "si"
-                  xn11.ChildNodes.Item(6).Attributes.GetNamedItem("Ultimo").Value = ""
-                  xn11.ChildNodes.Item(6).Attributes.GetNamedItem("cxp").Value = "5"
-                  xn11.ChildNodes.Item(6).Attributes.GetNamedItem("cyp").Value = "8"
-                  xn11.ChildNodes.Item(6).Attributes.GetNamedItem("cxg").Value = "32"
-                  xn11.ChildNodes.Item(6).Attributes.GetNamedItem("cyg").Value = "30"
+               If pregunta.Attributes.GetNamedItem("id").Value = cbo_tipoB.Text And pregunta.ChildNodes.Count = 7 Then
+                  pregunta.ChildNodes.Item(5).Attributes.GetNamedItem("Imagen").Value = ""
+                  pregunta.ChildNodes.Item(5).Attributes.GetNamedItem("Ultimo").Value = "si"
+                  pregunta.ChildNodes.Item(6).Attributes.GetNamedItem("Ultimo").Value = ""
+                  pregunta.ChildNodes.Item(6).Attributes.GetNamedItem("cxp").Value = "5"
+                  pregunta.ChildNodes.Item(6).Attributes.GetNamedItem("cyp").Value = "8"
+                  pregunta.ChildNodes.Item(6).Attributes.GetNamedItem("cxg").Value = "32"
+                  pregunta.ChildNodes.Item(6).Attributes.GetNamedItem("cyg").Value = "30"
                End If
             End If
          ElseIf TabControl2.SelectedIndex = 7 Then
@@ -258,14 +258,14 @@ Partial Public Class Form1
                lbl_cygImg8.Text = "30"
                lbl_Img8.Text = ""
                picImg8.Image = Nothing
-               If xn11.Attributes.GetNamedItem("id").Value = cbo_tipoB.Text And xn11.ChildNodes.Count = 8 Then
-                  xn11.ChildNodes.Item(6).Attributes.GetNamedItem("Imagen").Value = ""
-                  xn11.ChildNodes.Item(6).Attributes.GetNamedItem("Ultimo").Value = "si"
-                  xn11.ChildNodes.Item(7).Attributes.GetNamedItem("Ultimo").Value = ""
-                  xn11.ChildNodes.Item(7).Attributes.GetNamedItem("cxp").Value = "5"
-                  xn11.ChildNodes.Item(7).Attributes.GetNamedItem("cyp").Value = "8"
-                  xn11.ChildNodes.Item(7).Attributes.GetNamedItem("cxg").Value = "32"
-                  xn11.ChildNodes.Item(7).Attributes.GetNamedItem("cyg").Value = "30"
+               If pregunta.Attributes.GetNamedItem("id").Value = cbo_tipoB.Text And pregunta.ChildNodes.Count = 8 Then
+                  pregunta.ChildNodes.Item(6).Attributes.GetNamedItem("Imagen").Value = ""
+                  pregunta.ChildNodes.Item(6).Attributes.GetNamedItem("Ultimo").Value = "si"
+                  pregunta.ChildNodes.Item(7).Attributes.GetNamedItem("Ultimo").Value = ""
+                  pregunta.ChildNodes.Item(7).Attributes.GetNamedItem("cxp").Value = "5"
+                  pregunta.ChildNodes.Item(7).Attributes.GetNamedItem("cyp").Value = "8"
+                  pregunta.ChildNodes.Item(7).Attributes.GetNamedItem("cxg").Value = "32"
+                  pregunta.ChildNodes.Item(7).Attributes.GetNamedItem("cyg").Value = "30"
                End If
             End If
          ElseIf TabControl2.SelectedIndex = 8 Then
@@ -276,14 +276,14 @@ Partial Public Class Form1
                lbl_cygImg9.Text = "30"
                lbl_Img9.Text = ""
                picImg9.Image = Nothing
-               If xn11.Attributes.GetNamedItem("id").Value = cbo_tipoB.Text And xn11.ChildNodes.Count = 9 Then
-                  xn11.ChildNodes.Item(7).Attributes.GetNamedItem("Imagen").Value = ""
-                  xn11.ChildNodes.Item(7).Attributes.GetNamedItem("Ultimo").Value = "si"
-                  xn11.ChildNodes.Item(8).Attributes.GetNamedItem("Ultimo").Value = ""
-                  xn11.ChildNodes.Item(8).Attributes.GetNamedItem("cxp").Value = "5"
-                  xn11.ChildNodes.Item(8).Attributes.GetNamedItem("cyp").Value = "8"
-                  xn11.ChildNodes.Item(8).Attributes.GetNamedItem("cxg").Value = "32"
-                  xn11.ChildNodes.Item(8).Attributes.GetNamedItem("cyg").Value = "30"
+               If pregunta.Attributes.GetNamedItem("id").Value = cbo_tipoB.Text And pregunta.ChildNodes.Count = 9 Then
+                  pregunta.ChildNodes.Item(7).Attributes.GetNamedItem("Imagen").Value = ""
+                  pregunta.ChildNodes.Item(7).Attributes.GetNamedItem("Ultimo").Value = "si"
+                  pregunta.ChildNodes.Item(8).Attributes.GetNamedItem("Ultimo").Value = ""
+                  pregunta.ChildNodes.Item(8).Attributes.GetNamedItem("cxp").Value = "5"
+                  pregunta.ChildNodes.Item(8).Attributes.GetNamedItem("cyp").Value = "8"
+                  pregunta.ChildNodes.Item(8).Attributes.GetNamedItem("cxg").Value = "32"
+                  pregunta.ChildNodes.Item(8).Attributes.GetNamedItem("cyg").Value = "30"
                End If
             End If
          ElseIf TabControl2.SelectedIndex = 9 Then
@@ -294,14 +294,14 @@ Partial Public Class Form1
                lbl_cygImg10.Text = "30"
                lbl_Img10.Text = ""
                picImg10.Image = Nothing
-               If xn11.Attributes.GetNamedItem("id").Value = cbo_tipoB.Text And xn11.ChildNodes.Count = 10 Then
-                  xn11.ChildNodes.Item(8).Attributes.GetNamedItem("Imagen").Value = ""
-                  xn11.ChildNodes.Item(8).Attributes.GetNamedItem("Ultimo").Value = "si"
-                  xn11.ChildNodes.Item(9).Attributes.GetNamedItem("Ultimo").Value = ""
-                  xn11.ChildNodes.Item(9).Attributes.GetNamedItem("cxp").Value = "5"
-                  xn11.ChildNodes.Item(9).Attributes.GetNamedItem("cyp").Value = "8"
-                  xn11.ChildNodes.Item(9).Attributes.GetNamedItem("cxg").Value = "32"
-                  xn11.ChildNodes.Item(9).Attributes.GetNamedItem("cyg").Value = "30"
+               If pregunta.Attributes.GetNamedItem("id").Value = cbo_tipoB.Text And pregunta.ChildNodes.Count = 10 Then
+                  pregunta.ChildNodes.Item(8).Attributes.GetNamedItem("Imagen").Value = ""
+                  pregunta.ChildNodes.Item(8).Attributes.GetNamedItem("Ultimo").Value = "si"
+                  pregunta.ChildNodes.Item(9).Attributes.GetNamedItem("Ultimo").Value = ""
+                  pregunta.ChildNodes.Item(9).Attributes.GetNamedItem("cxp").Value = "5"
+                  pregunta.ChildNodes.Item(9).Attributes.GetNamedItem("cyp").Value = "8"
+                  pregunta.ChildNodes.Item(9).Attributes.GetNamedItem("cxg").Value = "32"
+                  pregunta.ChildNodes.Item(9).Attributes.GetNamedItem("cyg").Value = "30"
                End If
             End If
          ElseIf TabControl2.SelectedIndex = 10 Then
@@ -312,18 +312,18 @@ Partial Public Class Form1
             lbl_cygImg11.Text = "30"
             lbl_Img11.Text = ""
             picImg11.Image = Nothing
-            If xn11.Attributes.GetNamedItem("id").Value = cbo_tipoB.Text And xn11.ChildNodes.Count = 11 Then
-               xn11.ChildNodes.Item(9).Attributes.GetNamedItem("Imagen").Value = ""
-               xn11.ChildNodes.Item(9).Attributes.GetNamedItem("Ultimo").Value = "si"
-               xn11.ChildNodes.Item(10).Attributes.GetNamedItem("Ultimo").Value = ""
-               xn11.ChildNodes.Item(10).Attributes.GetNamedItem("cxp").Value = "5"
-               xn11.ChildNodes.Item(10).Attributes.GetNamedItem("cyp").Value = "8"
-               xn11.ChildNodes.Item(10).Attributes.GetNamedItem("cxg").Value = "32"
-               xn11.ChildNodes.Item(10).Attributes.GetNamedItem("cyg").Value = "30"
+            If pregunta.Attributes.GetNamedItem("id").Value = cbo_tipoB.Text And pregunta.ChildNodes.Count = 11 Then
+               pregunta.ChildNodes.Item(9).Attributes.GetNamedItem("Imagen").Value = ""
+               pregunta.ChildNodes.Item(9).Attributes.GetNamedItem("Ultimo").Value = "si"
+               pregunta.ChildNodes.Item(10).Attributes.GetNamedItem("Ultimo").Value = ""
+               pregunta.ChildNodes.Item(10).Attributes.GetNamedItem("cxp").Value = "5"
+               pregunta.ChildNodes.Item(10).Attributes.GetNamedItem("cyp").Value = "8"
+               pregunta.ChildNodes.Item(10).Attributes.GetNamedItem("cxg").Value = "32"
+               pregunta.ChildNodes.Item(10).Attributes.GetNamedItem("cyg").Value = "30"
             End If
          End If
       Next
-      xml111.Save(txt_ruta.Text)
+      xmlDoc.Save(txt_ruta.Text)
    End Sub
 
    ''' <summary>
