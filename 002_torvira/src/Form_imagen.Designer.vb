@@ -44,15 +44,15 @@ Partial Class Form_imagen
         Me.mnu_picture = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.VoltearVerticalmenteToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.VoltearHorizontalmenteToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
-        Me.Girar180ºToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
-        Me.ºALaDerechaToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
-        Me.ºToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.GirarToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.Girar90ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.Girar180ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ColorDialog1 = New System.Windows.Forms.ColorDialog
         Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
         Me.Timer1 = New System.Windows.Forms.Timer(Me.components)
         Me.ToolStrip2 = New System.Windows.Forms.ToolStrip
         Me.ToolStripLabel2 = New System.Windows.Forms.ToolStripLabel
-        Me.btn_caprturas = New System.Windows.Forms.ToolStripButton
+        Me.btn_capturas = New System.Windows.Forms.ToolStripButton
         Me.ToolStripcbo_capturas = New System.Windows.Forms.ToolStripComboBox
         Me.StatusStrip1 = New System.Windows.Forms.StatusStrip
         Me.labelInfo = New System.Windows.Forms.ToolStripStatusLabel
@@ -225,7 +225,7 @@ Partial Class Form_imagen
         '
         'mnu_picture
         '
-        Me.mnu_picture.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.VoltearVerticalmenteToolStripMenuItem, Me.VoltearHorizontalmenteToolStripMenuItem, Me.Girar180ºToolStripMenuItem})
+        Me.mnu_picture.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.VoltearVerticalmenteToolStripMenuItem, Me.VoltearHorizontalmenteToolStripMenuItem, Me.GirarToolStripMenuItem})
         Me.mnu_picture.Name = "mnu_picture"
         Me.mnu_picture.Size = New System.Drawing.Size(204, 70)
         '
@@ -243,26 +243,26 @@ Partial Class Form_imagen
         Me.VoltearHorizontalmenteToolStripMenuItem.Size = New System.Drawing.Size(203, 22)
         Me.VoltearHorizontalmenteToolStripMenuItem.Text = "Voltear Horizontalmente"
         '
-        'Girar180ºToolStripMenuItem
+        'GirarToolStripMenuItem
         '
-        Me.Girar180ºToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ºALaDerechaToolStripMenuItem, Me.ºToolStripMenuItem})
-        Me.Girar180ºToolStripMenuItem.Name = "Girar180ºToolStripMenuItem"
-        Me.Girar180ºToolStripMenuItem.Size = New System.Drawing.Size(203, 22)
-        Me.Girar180ºToolStripMenuItem.Text = "Girar"
+        Me.GirarToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Girar90ToolStripMenuItem, Me.Girar180ToolStripMenuItem})
+        Me.GirarToolStripMenuItem.Name = "GirarToolStripMenuItem"
+        Me.GirarToolStripMenuItem.Size = New System.Drawing.Size(203, 22)
+        Me.GirarToolStripMenuItem.Text = "Girar"
         '
-        'ºALaDerechaToolStripMenuItem
+        'Girar90ToolStripMenuItem
         '
-        Me.ºALaDerechaToolStripMenuItem.Image = My.Resources.Resources.arrow_turn_right
-        Me.ºALaDerechaToolStripMenuItem.Name = "ºALaDerechaToolStripMenuItem"
-        Me.ºALaDerechaToolStripMenuItem.Size = New System.Drawing.Size(132, 22)
-        Me.ºALaDerechaToolStripMenuItem.Text = "90º horario"
+        Me.Girar90ToolStripMenuItem.Image = My.Resources.Resources.arrow_turn_right
+        Me.Girar90ToolStripMenuItem.Name = "Girar90ToolStripMenuItem"
+        Me.Girar90ToolStripMenuItem.Size = New System.Drawing.Size(132, 22)
+        Me.Girar90ToolStripMenuItem.Text = "90º horario"
         '
-        'ºToolStripMenuItem
+        'Girar180ToolStripMenuItem
         '
-        Me.ºToolStripMenuItem.Image = My.Resources.Resources.arrow_undo
-        Me.ºToolStripMenuItem.Name = "ºToolStripMenuItem"
-        Me.ºToolStripMenuItem.Size = New System.Drawing.Size(132, 22)
-        Me.ºToolStripMenuItem.Text = "180º"
+        Me.Girar180ToolStripMenuItem.Image = My.Resources.Resources.arrow_undo
+        Me.Girar180ToolStripMenuItem.Name = "Girar180ToolStripMenuItem"
+        Me.Girar180ToolStripMenuItem.Size = New System.Drawing.Size(132, 22)
+        Me.Girar180ToolStripMenuItem.Text = "180º"
         '
         'ColorDialog1
         '
@@ -274,7 +274,7 @@ Partial Class Form_imagen
         'ToolStrip2
         '
         Me.ToolStrip2.GripStyle = System.Windows.Forms.ToolStripGripStyle.Hidden
-        Me.ToolStrip2.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripLabel2, Me.btn_caprturas, Me.ToolStripcbo_capturas})
+        Me.ToolStrip2.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripLabel2, Me.btn_capturas, Me.ToolStripcbo_capturas})
         Me.ToolStrip2.Location = New System.Drawing.Point(0, 25)
         Me.ToolStrip2.Name = "ToolStrip2"
         Me.ToolStrip2.RenderMode = System.Windows.Forms.ToolStripRenderMode.System
@@ -289,15 +289,15 @@ Partial Class Form_imagen
         Me.ToolStripLabel2.Size = New System.Drawing.Size(86, 22)
         Me.ToolStripLabel2.Text = "Capturar Pantallas"
         '
-        'btn_caprturas
+        'btn_capturas
         '
-        Me.btn_caprturas.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
-        Me.btn_caprturas.Image = My.Resources.Resources.capturas
-        Me.btn_caprturas.ImageTransparentColor = System.Drawing.Color.Magenta
-        Me.btn_caprturas.Name = "btn_caprturas"
-        Me.btn_caprturas.Size = New System.Drawing.Size(23, 22)
-        Me.btn_caprturas.Text = "ToolStripButton4"
-        Me.btn_caprturas.ToolTipText = "Se minimizará la aplicación  para realizar capturas de pantalla"
+        Me.btn_capturas.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.btn_capturas.Image = My.Resources.Resources.capturas
+        Me.btn_capturas.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.btn_capturas.Name = "btn_capturas"
+        Me.btn_capturas.Size = New System.Drawing.Size(23, 22)
+        Me.btn_capturas.Text = "ToolStripButton4"
+        Me.btn_capturas.ToolTipText = "Se minimizará la aplicación  para realizar capturas de pantalla"
         '
         'ToolStripcbo_capturas
         '
@@ -418,16 +418,16 @@ Partial Class Form_imagen
     Friend WithEvents Timer1 As System.Windows.Forms.Timer
     Friend WithEvents ToolStrip2 As System.Windows.Forms.ToolStrip
     Friend WithEvents ToolStripLabel2 As System.Windows.Forms.ToolStripLabel
-    Friend WithEvents btn_caprturas As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btn_capturas As System.Windows.Forms.ToolStripButton
     Friend WithEvents ToolStripcbo_capturas As System.Windows.Forms.ToolStripComboBox
     Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
     Friend WithEvents labelInfo As System.Windows.Forms.ToolStripStatusLabel
     Friend WithEvents mnu_picture As System.Windows.Forms.ContextMenuStrip
     Friend WithEvents VoltearVerticalmenteToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents VoltearHorizontalmenteToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Girar180ºToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ºALaDerechaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ºToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GirarToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Girar90ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Girar180ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents btnSeleccionAuto As System.Windows.Forms.ToolStripButton
     Friend WithEvents ToolStrip3 As System.Windows.Forms.ToolStrip
     Friend WithEvents ToolStripLabel5 As System.Windows.Forms.ToolStripLabel

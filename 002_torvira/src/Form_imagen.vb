@@ -39,11 +39,11 @@ Public Class Form_imagen
         ' timestamp is put before the extension, e.g. captura.png becomes "captura
         ' yyyyMMdd_HHmmss.png". A name with a folder is used as given and overwritten.
         If IO.Path.GetFileName(nombre).CompareTo(nombre) = 0 Then
-            Dim mydocs As String = My.Computer.FileSystem.SpecialDirectories.MyPictures
-            If Not mydocs.EndsWith("\") Then mydocs += "\"
-            nombre = mydocs + nombre
+            Dim misImagenes As String = My.Computer.FileSystem.SpecialDirectories.MyPictures
+            If Not misImagenes.EndsWith("\") Then misImagenes += "\"
+            nombre = misImagenes + nombre
             If IO.File.Exists(nombre) Then
-                nombre = String.Concat(mydocs, IO.Path.GetFileNameWithoutExtension(nombre), " ", DateTime.Now.ToString("yyyyMMdd_HHmmss"), ext)
+                nombre = String.Concat(misImagenes, IO.Path.GetFileNameWithoutExtension(nombre), " ", DateTime.Now.ToString("yyyyMMdd_HHmmss"), ext)
             End If
         End If
         picClipB.Image.Save(nombre, formato)
@@ -105,16 +105,16 @@ Public Class Form_imagen
         Try
             ToolStripcbo_plantillas.Items.Clear()
             Dim dir As String
-            Dim RendirList As String()
+            Dim carpetas As String()
 
             ' Each subfolder of plantillas beside the executable is one template set, listed by
             ' its last path segment. A missing folder throws, the method returns False, and the
             ' combo stays disabled.
-            RendirList = System.IO.Directory.GetDirectories(Application.StartupPath & "\plantillas\", "*.*", SearchOption.TopDirectoryOnly)
+            carpetas = System.IO.Directory.GetDirectories(Application.StartupPath & "\plantillas\", "*.*", SearchOption.TopDirectoryOnly)
 
-            For Each dir In RendirList
+            For Each dir In carpetas
                 dir = IO.Path.GetFileName(dir)
-                ToolStripcbo_plantillas.Items.Add(dir.ToString)
+                ToolStripcbo_plantillas.Items.Add(dir)
             Next
 
             Return True
@@ -180,7 +180,7 @@ Public Class Form_imagen
 
     End Sub
 
-    Private Sub Panel1_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles panelPic.Resize
+    Private Sub panelPic_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles panelPic.Resize
         ' Only stretch mode makes the picture follow the panel. In normal mode the picture keeps
         ' the image's size.
         If picClipB.SizeMode = PictureBoxSizeMode.StretchImage Then
@@ -264,8 +264,6 @@ Public Class Form_imagen
                 If btnSeleccionAuto.Enabled = False And btnRecuadro.Enabled = True And btnSeleccion.Enabled = True Then
                     cropX = e.X
                     cropY = e.Y
-                    Dim cropPen2 As New Pen(Color.White, 2)
-                    cropPen2.DashStyle = Drawing2D.DashStyle.Solid
                     ' The previous outline is erased first, then the new one drawn.
                     picClipB.Refresh()
                     Using g As Graphics = picClipB.CreateGraphics()
@@ -524,7 +522,7 @@ Public Class Form_imagen
         End If
     End Sub
 
-    Private Sub ºALaDerechaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ºALaDerechaToolStripMenuItem.Click
+    Private Sub Girar90ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Girar90ToolStripMenuItem.Click
         If Not (picClipB.Image Is Nothing) Then
             ' Turning the bitmap 90° swaps its width and height.
             picClipB.Image.RotateFlip(RotateFlipType.Rotate90FlipNone)
@@ -532,7 +530,7 @@ Public Class Form_imagen
         End If
     End Sub
 
-    Private Sub ºToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ºToolStripMenuItem.Click
+    Private Sub Girar180ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Girar180ToolStripMenuItem.Click
         If Not (picClipB.Image Is Nothing) Then
             picClipB.Image.RotateFlip(RotateFlipType.Rotate180FlipNone)
             picClipB.Refresh()
@@ -624,7 +622,7 @@ Public Class Form_imagen
         panelPic.Location = New System.Drawing.Point(0, 50)
     End Sub
 
-    Private Sub btn_caprturas_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_caprturas.Click
+    Private Sub btn_capturas_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_capturas.Click
 
         ToolStripcbo_capturas.Enabled = True
         ' Both windows are minimized so the user can capture other windows. Capturing continues
@@ -670,13 +668,13 @@ Public Class Form_imagen
     Private Sub ToolStripcbo_plantillas_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripcbo_plantillas.SelectedIndexChanged
         Try
 
-            Dim kr As String
+            Dim imagenPlantilla As String
             ToolStripcbo_imgplantilla.Items.Clear()
 
             ' Full paths of every PNG, searched recursively, are stored as items so that a
             ' selection can be loaded straight from its text.
-            For Each kr In My.Computer.FileSystem.GetFiles(Application.StartupPath + "\plantillas\" + ToolStripcbo_plantillas.SelectedItem.ToString(), Microsoft.VisualBasic.FileIO.SearchOption.SearchAllSubDirectories, "*.png")
-                ToolStripcbo_imgplantilla.Items.Add(kr)
+            For Each imagenPlantilla In My.Computer.FileSystem.GetFiles(Application.StartupPath + "\plantillas\" + ToolStripcbo_plantillas.SelectedItem.ToString(), Microsoft.VisualBasic.FileIO.SearchOption.SearchAllSubDirectories, "*.png")
+                ToolStripcbo_imgplantilla.Items.Add(imagenPlantilla)
             Next
 
             ToolStripcbo_imgplantilla.Enabled = True

@@ -72,7 +72,6 @@ Public Class ftpupload
         End If
 
         Dim fi As New FileInfo(newFile.FileName)
-        Dim fs As Long = fi.Length
         If fi.Length > 2097152 Then
             MsgBox("Archivo más grande de 2 MBs." & Environment.NewLine & "Enviálo por email a jlopez a 'jlopez@correo.example'", MsgBoxStyle.Critical, "Error")
             btnUpload.Enabled = False
