@@ -2,7 +2,7 @@ Imports System.IO
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 #Region "Gestion de menús y redimensionamiento de las imágenes"
-#Region "Enter en TextBoxDesc"
+#Region "Recuadro de selección sobre cada imagen"
     ''' <summary>
     ''' Every Paint handler here draws the one shared SelectionBoxObj. A box marked on any tab
     ''' appears at the same coordinates on whichever picture repaints, and only that picture's
