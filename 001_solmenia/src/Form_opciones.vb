@@ -177,9 +177,9 @@ End Class
 Public Class CommonFunctionsCls
     Public Function EncryptPassword(ByVal Password As String) As String
         Dim Ret As String = ""
-        Dim s As String = "ENCRYPTION_KEY_PLACEHOLDER"
+        Dim PrivateKey As String = "ENCRYPTION_KEY_PLACEHOLDER"
         Try
-            Ret = EncryptDecryptClass.EncryptPasswordMD5(Password, s)
+            Ret = EncryptDecryptClass.EncryptPasswordMD5(Password, PrivateKey)
         Catch ex As Exception
             Return Ret
         End Try
@@ -188,9 +188,9 @@ Public Class CommonFunctionsCls
 
     Public Function DecryptPassword(ByVal Password As String) As String
         Dim Ret As String = ""
-        Dim s As String = "ENCRYPTION_KEY_PLACEHOLDER"
+        Dim PrivateKey As String = "ENCRYPTION_KEY_PLACEHOLDER"
         Try
-            Ret = EncryptDecryptClass.DecryptPasswordMD5(Password, s)
+            Ret = EncryptDecryptClass.DecryptPasswordMD5(Password, PrivateKey)
         Catch ex As Exception
             Return Ret
         End Try
